@@ -1,0 +1,57 @@
+Partial Class MainForm
+    Inherits Nevron.UI.WinForm.Controls.NForm
+
+    Friend WithEvents NSkinRes As Nevron.UI.WinForm.Controls.NSkinResource
+    Friend WithEvents NMenu As Nevron.UI.WinForm.Controls.NCommandBarsManager
+    Friend WithEvents NotifyShow As System.Windows.Forms.NotifyIcon
+    Friend WithEvents NMenuBar1 As Nevron.UI.WinForm.Controls.NMenuBar
+    Friend WithEvents MenuFile As Nevron.UI.WinForm.Controls.NCommand
+    Friend WithEvents MenuNewAll As Nevron.UI.WinForm.Controls.NCommand
+    Friend WithEvents MenuSave As Nevron.UI.WinForm.Controls.NCommand
+    Friend WithEvents MenuSaveAs As Nevron.UI.WinForm.Controls.NCommand
+    Friend WithEvents MenuTools As Nevron.UI.WinForm.Controls.NCommand
+    Friend WithEvents MenuOpen As Nevron.UI.WinForm.Controls.NCommand
+    Friend WithEvents MenuExit As Nevron.UI.WinForm.Controls.NCommand
+    Friend WithEvents MenuSetting As Nevron.UI.WinForm.Controls.NCommand
+    Friend WithEvents MenuEdit As Nevron.UI.WinForm.Controls.NCommand
+    Friend WithEvents MenuUndo As Nevron.UI.WinForm.Controls.NCommand
+    Friend WithEvents MenuHelp As Nevron.UI.WinForm.Controls.NCommand
+    Friend WithEvents MenuRedo As Nevron.UI.WinForm.Controls.NCommand
+    Friend WithEvents MenuHelpItem As Nevron.UI.WinForm.Controls.NCommand
+    Friend WithEvents MenuAbout As Nevron.UI.WinForm.Controls.NCommand
+    Friend WithEvents MenuMedia As Nevron.UI.WinForm.Controls.NCommand
+    Friend WithEvents MenuPlay As Nevron.UI.WinForm.Controls.NCommand
+    Friend WithEvents MenuPause As Nevron.UI.WinForm.Controls.NCommand
+    Friend WithEvents ToolbarCommon As Nevron.UI.WinForm.Controls.NDockingToolbar
+    Friend WithEvents NDocker As Nevron.UI.WinForm.Docking.NDockManager
+    Friend WithEvents NDockingIO As Nevron.UI.WinForm.Docking.NDockingPanel
+    Friend WithEvents NTextLog As Nevron.UI.WinForm.Controls.NTextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents TextAr As Nevron.UI.WinForm.Controls.NTextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents TextAl As Nevron.UI.WinForm.Controls.NTextBox
+    Friend WithEvents TextBy As Nevron.UI.WinForm.Controls.NTextBox
+    Friend WithEvents NDockingLyric As Nevron.UI.WinForm.Docking.NDockingPanel
+    Friend WithEvents NDockingSource As Nevron.UI.WinForm.Docking.NDockingPanel
+    Friend WithEvents NDockingReady As Nevron.UI.WinForm.Docking.NDockingPanel
+    Friend WithEvents NDockingMediaDep As Nevron.UI.WinForm.Docking.NDockingPanel
+    Friend WithEvents MediaPlayer As AxWMPLib.AxWindowsMediaPlayer
+    Friend WithEvents NDockingList As Nevron.UI.WinForm.Docking.NDockingPanel
+    Friend WithEvents NDockingMedia As Nevron.UI.WinForm.Docking.NDockingPanel
+    Friend WithEvents ListTimeLine As Nevron.UI.WinForm.Controls.NListBox
+    Friend WithEvents ListLyric As Nevron.UI.WinForm.Controls.NListBox
+    Friend WithEvents NTextSource As Nevron.UI.WinForm.Controls.NTextBox
+    Friend WithEvents NListReady As Nevron.UI.WinForm.Controls.NListBox
+    Friend WithEvents TrackBarVolume As System.Windows.Forms.TrackBar
+    Friend WithEvents BarNew As Nevron.UI.WinForm.Controls.NCommand
+    Friend WithEvents BarOpen As Nevron.UI.WinForm.Controls.NCommand
+    Friend WithEvents BarSave As Nevron.UI.WinForm.Controls.NCommand
+    Friend WithEvents BarSaveAs As Nevron.UI.WinForm.Controls.NCommand
+    Friend WithEvents BarUndo As Nevron.UI.WinForm.Controls.NCommand
+    Friend WithEvents BarRedo As Nevron.UI.WinForm.Controls.NCommand
+    Friend WithEvents BarPlay As Nevron.UI.WinForm.Controls.NCommand
+    Friend WithEvents BarPause As Nevron.UI.WinForm.Controls.NCommand
+    Friend WithEvents NDockingLrcInfo As Nevron.UI.WinForm.Docking.NDockingPanel
+End Class

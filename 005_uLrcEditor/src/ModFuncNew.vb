@@ -1,0 +1,5 @@
+Module ModFuncNew
+    Public Sub MoveTime()
+    End Sub
+
+End Module
