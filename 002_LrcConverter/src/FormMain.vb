@@ -59,7 +59,7 @@ Public Class FormMain
                     ' The text is converted to a number and compared with the size in bytes. An
                     ' empty box means no limit.
                     If My.Computer.FileSystem.GetFileInfo(FileName).Length > TextFileVolume.Text Then
-                        SubLog(FileName.Substring(FileName.LastIndexOf("\") + 1) & "大小超过限制")
+                        SubLog(FileName.Substring(FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1) & "大小超过限制")
                         Continue For
                     End If
                 End If
@@ -67,31 +67,31 @@ Public Class FormMain
                 ' the log prompt. The comparison is case-sensitive.
                 If FileName.Substring(FileName.LastIndexOf(".")) = ".lrc" Then
                     If CheckTip.Checked = True Then
-                        If MsgBox("是否转换" & FileName.Substring(FileName.LastIndexOf("\") + 1), MsgBoxStyle.YesNo, "Converting") <> MsgBoxResult.Yes Then
-                            SubLog(FileName.Substring(FileName.LastIndexOf("\") + 1) & "转换被用户取消")
+                        If MsgBox("是否转换" & FileName.Substring(FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1), MsgBoxStyle.YesNo, "Converting") <> MsgBoxResult.Yes Then
+                            SubLog(FileName.Substring(FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1) & "转换被用户取消")
                             Continue For
                         End If
                     End If
                     Dim LrcTxt As String = Converter(FileName)
                     If TextTargetPath.Text = "" Then
-                        TargetFolder = FileName.Substring(0, FileName.LastIndexOf("\"))
+                        TargetFolder = FileName.Substring(0, FileName.LastIndexOf(IO.Path.DirectorySeparatorChar))
                     Else
                         If System.IO.Directory.Exists(TextTargetPath.Text) Then
                             TargetFolder = TextTargetPath.Text
                         Else
-                            TargetFolder = FileName.Substring(0, FileName.LastIndexOf("\"))
+                            TargetFolder = FileName.Substring(0, FileName.LastIndexOf(IO.Path.DirectorySeparatorChar))
                         End If
                     End If
                     ' An existing .txt is never overwritten here, while folder conversion
                     ' overwrites it.
-                    If Not System.IO.File.Exists(TargetFolder & "\" & FileName.Substring(FileName.LastIndexOf("\") + 1, FileName.LastIndexOf(".") - FileName.LastIndexOf("\") - 1) & ".txt") Then
-                        Dim target As String = TargetFolder & "\" & FileName.Substring(FileName.LastIndexOf("\") + 1, FileName.LastIndexOf(".") - FileName.LastIndexOf("\") - 1) & ".txt"
+                    If Not System.IO.File.Exists(TargetFolder & "\" & FileName.Substring(FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1, FileName.LastIndexOf(".") - FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) - 1) & ".txt") Then
+                        Dim target As String = TargetFolder & "\" & FileName.Substring(FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1, FileName.LastIndexOf(".") - FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) - 1) & ".txt"
                         Dim writer As New System.IO.StreamWriter(target)
                         writer.Write(LrcTxt)
                         writer.Close()
-                        SubLog(FileName.Substring(FileName.LastIndexOf("\") + 1) & "转换成功")
+                        SubLog(FileName.Substring(FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1) & "转换成功")
                     Else
-                        SubLog(FileName.Substring(FileName.LastIndexOf("\") + 1) & "文件已存在")
+                        SubLog(FileName.Substring(FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1) & "文件已存在")
                     End If
 
                 End If
@@ -215,7 +215,7 @@ Public Class FormMain
                 For Each FileName As String In System.IO.Directory.GetFiles(TextConvertFolder.Text)
                     If FileName.Substring(FileName.LastIndexOf(".")) = ".lrc" Then
                         Dim LrcTxt As String = Converter(FileName)
-                        Dim writer As New System.IO.StreamWriter(TargetFolder & "\" & FileName.Substring(FileName.LastIndexOf("\") + 1, FileName.LastIndexOf(".") - FileName.LastIndexOf("\") - 1) & ".txt")
+                        Dim writer As New System.IO.StreamWriter(TargetFolder & "\" & FileName.Substring(FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1, FileName.LastIndexOf(".") - FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) - 1) & ".txt")
                         writer.Write(LrcTxt)
                         writer.Close()
 
@@ -272,10 +272,18 @@ Public Class FormMain
     End Function
 
     Private Sub TextTargetPath_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles TextTargetPath.DragDrop
-
+        ' Only the first dropped path is used; a dropped folder becomes the target path.
+        Dim tmpTmpStr As String = CType(e.Data.GetData(DataFormats.FileDrop), Array).GetValue(0).ToString()
+        If System.IO.Directory.Exists(tmpTmpStr) Then
+            TextTargetPath.Text = tmpTmpStr
+        End If
     End Sub
 
     Private Sub TextTargetPath_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles TextTargetPath.DragEnter
-
+        If e.Data.GetDataPresent(DataFormats.FileDrop) Then
+            e.Effect = DragDropEffects.Link
+        Else
+            e.Effect = DragDropEffects.None
+        End If
     End Sub
 End Class

@@ -48,6 +48,9 @@ Public Class FormMediaInfo
 
             '处理ID3v1标签 ,  ID3v1:最后128字节，前三个字节为TAG标记，然后30字节歌曲名，接着30歌手，专辑标题30，发行年份4，随后为30字节备注，最后一个字节为类型
             Fs.Position = FileSizelong - 128
+            ' The same 128 bytes are kept for ID3v1_Guess, then read again field by field.
+            Mp3Binfo = ModMedia.ByteToString(TestBr.ReadBytes(128)).ToCharArray
+            Fs.Position = FileSizelong - 128
             ' The tag is the last 128 bytes: 3+30+30+30+4+30+1. A file under 128 bytes gives a
             ' negative position, which throws and is logged.
             FileDataStr = ModMedia.ByteToString(TestBr.ReadBytes(3))
@@ -84,8 +87,8 @@ Public Class FormMediaInfo
         Dim TempStr As String
 
         Try
-            ' Mp3Binfo is set from outside; when it is Nothing, Length throws and the Catch logs
-            ' it.
+            ' Mp3Binfo is filled by ReadID3v1; when no file was read it is Nothing, Length throws and
+            ' the Catch logs it.
             If Mp3Binfo.Length > 1 Then
                 '从中分析出标题等
                 If Mp3Binfo(0) = "T" And Mp3Binfo(1) = "A" And Mp3Binfo(2) = "G" Then

@@ -330,10 +330,8 @@ Partial Public Class MainForm
         '
         'MenuRedo
         '
-        Me.MenuRedo.Enabled = False
         Me.MenuRedo.Properties.Shortcut = New Nevron.UI.WinForm.Controls.NShortcut(System.Windows.Forms.Keys.R, System.Windows.Forms.Keys.Alt)
         Me.MenuRedo.Properties.Text = "重复(&R)"
-        Me.MenuRedo.Properties.Visible = False
         '
         'MenuCopy
         '
@@ -477,7 +475,6 @@ Partial Public Class MainForm
         'MenuRecy
         '
         Me.MenuRecy.Properties.Text = "回收站"
-        Me.MenuRecy.Properties.Visible = False
         '
         'MenuPlugin
         '
@@ -487,9 +484,7 @@ Partial Public Class MainForm
         '
         'iPlugUpdata
         '
-        Me.iPlugUpdata.Enabled = False
         Me.iPlugUpdata.Properties.Text = "更新(&U)"
-        Me.iPlugUpdata.Properties.Visible = False
         '
         'iPlugTimeTool
         '
@@ -587,7 +582,6 @@ Partial Public Class MainForm
         '
         'BarRedo
         '
-        Me.BarRedo.Enabled = False
         Me.BarRedo.Properties.ImageInfo.Image = My.Resources.Resources.redo
         Me.BarRedo.Properties.Style = Nevron.UI.WinForm.Controls.CommandStyle.Image
         Me.BarRedo.Properties.Text = "重复"
@@ -976,6 +970,7 @@ Partial Public Class MainForm
         'NListReady
         '
         Me.NListReady.AllowDrop = True
+        Me.NListReady.ContextMenuStrip = Me.MenuReady
         Me.NListReady.Dock = System.Windows.Forms.DockStyle.Fill
         Me.NListReady.Location = New System.Drawing.Point(0, 0)
         Me.NListReady.Name = "NListReady"

@@ -62,6 +62,10 @@ Partial Public Class MainForm
         LrcOpen()
     End Sub
 
+    Private Sub nMenuLate_Click(ByVal sender As Object, ByVal e As CommandEventArgs) Handles nMenuLate1.Click, nMenuLate2.Click, nMenuLate3.Click, nMenuLate4.Click, nMenuLate5.Click
+        LrcOpen(CType(sender, NCommand).Properties.Text)
+    End Sub
+
     Private Sub MenuSave_Click(ByVal sender As Object, ByVal e As CommandEventArgs) Handles MenuSave.Click
         If IsNew = True Then
             ' A new lyric has no path yet, so its first save always asks for one, starting in the

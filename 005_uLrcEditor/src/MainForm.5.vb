@@ -186,7 +186,7 @@ Partial Public Class MainForm
         End Try
     End Sub
 
-    Private Sub BarUndo_Click(ByVal sender As Object, ByVal e As Nevron.UI.WinForm.Controls.CommandEventArgs) Handles BarUndo.Click
+    Private Sub BarUndo_Click(ByVal sender As Object, ByVal e As Nevron.UI.WinForm.Controls.CommandEventArgs) Handles BarUndo.Click, MenuUndo.Click
         Try
             Undo()
             Combination()
@@ -195,13 +195,17 @@ Partial Public Class MainForm
         End Try
     End Sub
 
-    Private Sub BarRedo_Click(ByVal sender As Object, ByVal e As Nevron.UI.WinForm.Controls.CommandEventArgs) Handles BarRedo.Click
+    Private Sub BarRedo_Click(ByVal sender As Object, ByVal e As Nevron.UI.WinForm.Controls.CommandEventArgs) Handles BarRedo.Click, MenuRedo.Click
         Try
             Redo()
             Combination()
         Catch
 
         End Try
+    End Sub
+
+    Private Sub BarRefresh_Click(ByVal sender As Object, ByVal e As Nevron.UI.WinForm.Controls.CommandEventArgs) Handles BarRefresh.Click
+        RefreshLyric()
     End Sub
 
     Private Sub BarPlay_Click(ByVal sender As Object, ByVal e As Nevron.UI.WinForm.Controls.CommandEventArgs) Handles BarPlay.Click

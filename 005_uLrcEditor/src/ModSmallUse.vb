@@ -2,7 +2,7 @@ Imports System.IO
 
 Module ModSmallUse
     Public Sub WriteLrcEditorINI(ByVal wLrcFile As String)
-        If File.Exists(wLrcFile) And GetExtension(wLrcFile).ToLower = "lrc" Then
+        If File.Exists(wLrcFile) And GetExtension(wLrcFile).ToLower = ".lrc" Then
             ' Overwrites LrcEditor.INI beside the executable with the single line
             ' "[LrcFileName]=path".
             Dim buiWriteINI As New StreamWriter(My.Application.Info.DirectoryPath & "\LrcEditor.INI")

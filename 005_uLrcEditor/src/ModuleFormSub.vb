@@ -174,14 +174,16 @@ Module ModuleFormSub
         End Try
     End Sub
     '打开Lrc文件
-    Sub LrcOpen()
+    Sub LrcOpen(Optional ByVal FileName As String = "")
         If IsChanged = True Then
             If MsgBox("内容已更改,是否保存？", MsgBoxStyle.YesNo, "Save") = MsgBoxResult.Yes Then LrcSave(LyricFile)
         End If
         MainForm.OpenLrc.Filter = "LRC|*.lrc|所有文件|*.*"
-        If MainForm.OpenLrc.ShowDialog() = DialogResult.OK Then
-            If System.IO.File.Exists(MainForm.OpenLrc.FileName) = True Then
-                LyricFile = MainForm.OpenLrc.FileName
+        ' A file named by the caller, such as a recent file, is opened without the dialog.
+        If FileName <> "" OrElse MainForm.OpenLrc.ShowDialog() = DialogResult.OK Then
+            If FileName = "" Then FileName = MainForm.OpenLrc.FileName
+            If System.IO.File.Exists(FileName) = True Then
+                LyricFile = FileName
                 RefreshLyric()
                 IsNew = False
                 SaveLateFile(LyricFile) '专门处理最近文件过程
@@ -224,36 +226,46 @@ Module ModuleFormSub
     '记录最近文件的子程序
     Sub SaveLateFile(ByVal sLateFile As String)
         Try
-            ' This is a relative path, so it is resolved against the current directory. A missing
-            ' file throws and is only logged.
-            Dim WriteLateFile As New System.IO.StreamReader("LateFile.uli")
-            Dim LateString As String = WriteLateFile.ReadLine()
+            ' This is a relative path, so it is resolved against the current directory. It is
+            ' created on the first save.
+            Dim LateString As String = ""
+            Dim WriteLateFile As System.IO.StreamReader = Nothing
+            If System.IO.File.Exists("LateFile.uli") Then
+                WriteLateFile = New System.IO.StreamReader("LateFile.uli")
+                LateString = WriteLateFile.ReadLine()
+            End If
             Dim i As Integer = 1
             ' The new path takes slot 0, and up to three older entries from LateFile.uli fill
-            ' slots 1 to 3.
+            ' slots 1 to 3; an older entry of the same path is dropped.
             LatePath(0) = sLateFile
             Do While LateString <> "" And i < 4
-                LatePath(i) = LateString
+                If LateString <> sLateFile Then
+                    LatePath(i) = LateString
+                    i = i + 1
+                End If
                 LateString = WriteLateFile.ReadLine()
-                i = i + 1
             Loop
-            For j As Integer = 0 To i
+            If WriteLateFile IsNot Nothing Then WriteLateFile.Close()
+            Dim LateWriter As New System.IO.StreamWriter("LateFile.uli")
+            MainForm.MenuLatest.Properties.Visible = True
+            For j As Integer = 0 To i - 1
+                LateWriter.WriteLine(LatePath(j))
                 Select Case j
                     Case 0
-                        MainForm.nMenuLate1.Properties.Text = LateString
+                        MainForm.nMenuLate1.Properties.Text = LatePath(j)
                         MainForm.nMenuLate1.Properties.Visible = True
                     Case 1
-                        MainForm.nMenuLate2.Properties.Text = LateString
+                        MainForm.nMenuLate2.Properties.Text = LatePath(j)
                         MainForm.nMenuLate2.Properties.Visible = True
                     Case 2
-                        MainForm.nMenuLate3.Properties.Text = LateString
+                        MainForm.nMenuLate3.Properties.Text = LatePath(j)
                         MainForm.nMenuLate3.Properties.Visible = True
                     Case 3
-                        MainForm.nMenuLate4.Properties.Text = LateString
+                        MainForm.nMenuLate4.Properties.Text = LatePath(j)
                         MainForm.nMenuLate4.Properties.Visible = True
                 End Select
             Next
-            WriteLateFile.Close()
+            LateWriter.Close()
         Catch ex As Exception
             OLog("保存最近的文件时发生错误:" & ex.Message)
         End Try
@@ -308,7 +320,7 @@ Module ModuleFormSub
     Sub InsertItem()
         IsChanged = True
         ' Nothing is inserted unless CheckTime returns "OK".
-        If CheckTime("Insert") = "OK" Then
+        If CheckTime(MainForm.TextTimeLine.Text) = "OK" Then
             ' With no row selected, the new line is appended to both lists and to the end of the
             ' source text.
             If MainForm.ListTimeLine.SelectedIndex < 0 Then

@@ -23,6 +23,7 @@ Module ModuleFunction
         End Try
     End Sub
     Public Sub Logger(ByVal LogText As String)
+        OLog(LogText)
     End Sub
     Public Sub RefreshLyric()
         OLog("开始读入歌词文件")

@@ -14,6 +14,8 @@ Module ModuleInit
             Dim Path As String
             ' Windows file names may not contain ":", so a time such as 12:30:05 becomes 12.30.05.
             sName = sName.Replace(":", ".")     '把文件名中不能带的":'使用"."
+            ' Nor "/", which dates such as 12/15/2026 contain.
+            sName = sName.Replace("/", "-")
 
             If Not Directory.Exists("Log") Then
                 Directory.CreateDirectory("Log")   '没有Log目录就创建
@@ -50,6 +52,7 @@ Module ModuleInit
             OLog("开始读外部取配置文件")
             ReadLrcFileName()   '读歌词文件名
             RefreshLyric()      '读歌词
+            LoadLateFile()      '最近的文件
             ' ReDim gives indexes 0 to MaxUndoTimes, so 20 yields 21 slots, and drops any earlier
             ' undo entries.
             ReDim DoSaving(My.Settings.MaxUndoTimes)    '重置可撤销次数
@@ -129,6 +132,7 @@ Module ModuleInit
                 NowCount = 0
                 While LStr <> ""
                     LatePath(NowCount) = LStr
+                    MainForm.MenuLatest.Properties.Visible = True
                     Select Case NowCount
                         Case 0
                             MainForm.nMenuLate1.Properties.Text = LStr
