@@ -1,0 +1,136 @@
+Imports System.Reflection
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs the tests' form work on one UI thread, as the programs run theirs, and answers the
+''' dialogs the programs open while a test waits.
+''' </summary>
+Friend Module Ui
+    Private Host As Form
+    Private ReadOnly Answers As New Queue(Of Action(Of Form))
+    Private ReadOnly Answered As New HashSet(Of Form)
+    ''' <summary>The text of each message box answered, oldest first.</summary>
+    Public ReadOnly Messages As New List(Of String)
+
+    Public Sub Run(ByVal action As Action)
+        If Host Is Nothing Then
+            Dim ready As New ManualResetEvent(False)
+            Dim uiThread As New Thread(
+                Sub()
+                    Host = New Form
+                    Dim handle As IntPtr = Host.Handle
+                    Dim answerTimer As New System.Windows.Forms.Timer With {.Interval = 50}
+                    AddHandler answerTimer.Tick, AddressOf AnswerOpenDialog
+                    answerTimer.Start()
+                    ready.Set()
+                    Application.Run()
+                End Sub)
+            uiThread.SetApartmentState(ApartmentState.STA)
+            uiThread.IsBackground = True
+            uiThread.Start()
+            ready.WaitOne()
+            ' The UI thread's loop ends before the test domain is unloaded.
+            AddHandler AppDomain.CurrentDomain.DomainUnload, Sub()
+                                                                 Host.Invoke(New Action(AddressOf Application.ExitThread))
+                                                                 uiThread.Join(5000)
+                                                             End Sub
+        End If
+        Dim failure As Exception = Nothing
+        Host.Invoke(Sub()
+                        Try
+                            action()
+                        Catch ex As Exception
+                            failure = ex
+                        End Try
+                    End Sub)
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+
+    ''' <summary>Lets the UI thread work until the condition holds; fails after 20 seconds.</summary>
+    Public Sub WaitFor(ByVal condition As Func(Of Boolean))
+        Dim until As DateTime = DateTime.Now.AddSeconds(20)
+        While Not condition()
+            Assert.True(DateTime.Now < until, "timed out")
+            Application.DoEvents()
+            Thread.Sleep(20)
+        End While
+    End Sub
+
+    ''' <summary>Lets the UI thread work for the given time.</summary>
+    Public Sub Pause(ByVal milliseconds As Integer)
+        Dim until As DateTime = DateTime.Now.AddMilliseconds(milliseconds)
+        WaitFor(Function() DateTime.Now >= until)
+    End Sub
+
+    ''' <summary>The next dialog that opens is handed to the given action.</summary>
+    Public Sub OnDialog(ByVal action As Action(Of Form))
+        Answers.Enqueue(action)
+    End Sub
+
+    ''' <summary>The next message box is answered with the given button.</summary>
+    Public Sub Answer(ByVal result As DialogResult)
+        OnDialog(Sub(box) box.DialogResult = result)
+    End Sub
+
+    ''' <summary>The next file dialog is given the path and accepted.</summary>
+    Public Sub Choose(ByVal dialog As FileDialog, ByVal path As String)
+        OnDialog(Sub(box)
+                     DialogField(Of ComboBox)(dialog, "fileNameComboBox").Text = path
+                     DialogField(Of Button)(dialog, "openSaveButton").PerformClick()
+                 End Sub)
+    End Sub
+
+    Private Function DialogField(Of T)(ByVal dialog As FileDialog, ByVal name As String) As T
+        Return CType(GetType(FileDialog).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog), T)
+    End Function
+
+    ''' <summary>Answers the newest modal form; one nobody expected is cancelled.</summary>
+    Private Sub AnswerOpenDialog(ByVal sender As Object, ByVal e As EventArgs)
+        For Each open As Form In Application.OpenForms
+            If open.Modal AndAlso open.Visible AndAlso Not Answered.Contains(open) Then
+                Answered.Add(open)
+                ' A dialog object shown again is a new dialog.
+                AddHandler open.VisibleChanged, Sub(form, args) Answered.Remove(CType(form, Form))
+                Dim text As FieldInfo = open.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                If text IsNot Nothing Then Messages.Add(CStr(text.GetValue(open)))
+                If Answers.Count > 0 Then
+                    Answers.Dequeue()(open)
+                Else
+                    open.DialogResult = DialogResult.Cancel
+                End If
+                Exit For
+            End If
+        Next
+    End Sub
+
+    ''' <summary>The suite's folder as the build lays it out.</summary>
+    Public ReadOnly Property Suite As String
+        Get
+            Return Path.GetFullPath(Path.Combine(Path.GetDirectoryName(GetType(Ui).Assembly.Location), "..", "..", "out"))
+        End Get
+    End Property
+
+    ''' <summary>A new empty folder for one test's files.</summary>
+    Public Function NewFolder() As String
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "lyrictests", Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(folder)
+        Return folder
+    End Function
+
+    ''' <summary>Raises a control's file drop, as a drag from a file manager does.</summary>
+    Public Sub DropFile(ByVal target As Control, ByVal path As String)
+        Dim data As New DataObject(DataFormats.FileDrop, New String() {path})
+        Dim args As New DragEventArgs(data, 0, 0, 0, DragDropEffects.All, DragDropEffects.None)
+        Dim raise As MethodInfo = GetType(Control).GetMethod("OnDragEnter", BindingFlags.NonPublic Or BindingFlags.Instance)
+        raise.Invoke(target, New Object() {args})
+        Assert.NotEqual(DragDropEffects.None, args.Effect)
+        GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, New Object() {args})
+    End Sub
+
+    ''' <summary>Raises a key press on a control, as the user's keyboard does.</summary>
+    Public Sub PressKey(ByVal target As Control, ByVal keys As Keys)
+        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, New Object() {New KeyEventArgs(keys)})
+    End Sub
+End Module
