@@ -59,10 +59,13 @@ Namespace Nevron.UI.WinForm.Docking
             Next
         End Sub
 
+        ''' <summary>A child's preferred size, at least 80 pixels each way so that its lists stay readable.</summary>
         Private Shared Function PreferredOf(ByVal child As Control) As Size
-            If TypeOf child Is NDockZone Then Return CType(child, NDockZone).SizeInfo.PrefferedSize
-            If TypeOf child Is NDockingPanelHost Then Return CType(child, NDockingPanelHost).SizeInfo.PrefferedSize
-            Return Size.Empty
+            Dim preferred As Size = Size.Empty
+            If TypeOf child Is NDockZone Then preferred = CType(child, NDockZone).SizeInfo.PrefferedSize
+            If TypeOf child Is NDockingPanelHost Then preferred = CType(child, NDockingPanelHost).SizeInfo.PrefferedSize
+            If preferred = Size.Empty Then Return preferred
+            Return New Size(Math.Max(80, preferred.Width), Math.Max(80, preferred.Height))
         End Function
     End Class
 
