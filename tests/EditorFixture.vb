@@ -12,6 +12,8 @@ Public Class EditorFixture
     Public ReadOnly LastFile As String
     ''' <summary>The time and lyric lists as InitLoad left them.</summary>
     Public StartLines As String()
+    ''' <summary>The log file InitLoad wrote, and what it holds.</summary>
+    Public StartLogFile, StartLog As String
 
     Public Sub New()
         Folder = Path.GetDirectoryName(GetType(uLrcEditor.MainForm).Assembly.Location)
@@ -33,6 +35,8 @@ Public Class EditorFixture
         System.IO.File.WriteAllText(Path.Combine(Folder, "LrcEditor.INI"), "[LrcFileName]=" & LastFile)
         Run(Sub()
                 Editor.Show()
+                StartLogFile = ModuleInit.LogFile
+                StartLog = System.IO.File.ReadAllText(StartLogFile)
                 StartLines = Enumerable.Range(0, Editor.ListTimeLine.Items.Count).Select(Function(i) Editor.ListTimeLine.Items(i).Text & "|" & Editor.ListLyric.Items(i).Text).ToArray
             End Sub)
     End Sub

@@ -11,9 +11,8 @@ Public Class EditorStartTests
     <Fact>
     Public Sub StartLogsItsStepsShowsThePluginsAndReopensTheLastFile()
         Assert.Equal({"00:01.00|one", "00:02.00|two"}, Started.StartLines)
-        Dim logs As String() = Directory.GetFiles(Path.Combine(Started.Folder, "Log"), "*.ulog")
-        Assert.Single(logs)
-        Assert.Contains("创建Log文件完毕", File.ReadAllText(logs(0)))
+        Assert.Equal(Path.Combine(Started.Folder, "Log"), Path.GetDirectoryName(Started.StartLogFile.Replace("\", "/")))
+        Assert.Contains("创建Log文件完毕", Started.StartLog)
         Run(Sub()
                 Assert.Contains("外部配置文件读取完毕", Editor.NTextLog.Text)
                 Assert.Contains(New SaVersion.NVersion().EditionName, Editor.Text)

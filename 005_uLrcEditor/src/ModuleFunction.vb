@@ -364,12 +364,14 @@ Module ModuleFunction
             MainForm.ListTimeLine.Sorted = False
             Dim k As Integer
             Dim m As Integer
-            ' Lyrics are paired back by matching stamp text. Each stamp adds every lyric whose old
-            ' stamp equals it, so two equal stamps add both lyrics twice.
+            ' Lyrics are paired back by matching stamp text. Each old stamp is used once, so two equal
+            ' stamps keep their two lyrics in their old order.
             For k = 0 To ListCount - 1
                 For m = 0 To ListCount - 1
                     If MainForm.ListTimeLine.Items(k).Text = ListTimeSort(m) Then
                         MainForm.ListLyric.Items.Add(ListLyricSort(m))
+                        ListTimeSort(m) = Nothing
+                        Exit For
                     End If
                 Next
             Next
