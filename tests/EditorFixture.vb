@@ -88,6 +88,12 @@ Public MustInherit Class EditorTestBase
         Return Nothing
     End Function
 
+    ''' <summary>Brings a docking panel's tab to the front, as a click on the tab does.</summary>
+    Protected Shared Sub ShowTab(ByVal panel As Nevron.UI.WinForm.Docking.NDockingPanel)
+        Dim page As TabPage = CType(panel.Parent, TabPage)
+        CType(page.Parent, TabControl).SelectedTab = page
+    End Sub
+
     ''' <summary>Writes a lyric file and opens it in the editor, as a recent file is opened.</summary>
     Protected Shared Function Open(ByVal ParamArray lines As String()) As String
         Dim file As String = Path.Combine(NewFolder(), "song.lrc")

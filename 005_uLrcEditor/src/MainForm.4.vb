@@ -219,7 +219,7 @@ Partial Public Class MainForm
             int_file = 0
             ' A missing log folder makes GetFiles throw; the empty Catch then ends the handler
             ' with no message and no count.
-            files = Directory.GetFiles(My.Application.Info.DirectoryPath & "\log")
+            files = Directory.GetFiles(My.Application.Info.DirectoryPath & "\Log")
             For Each single_file In files
                 ' The extension is taken from the last dot of the full path and compared
                 ' case-sensitively, so only names ending exactly in ".ulog" are deleted and
