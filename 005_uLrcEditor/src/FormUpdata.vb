@@ -14,6 +14,8 @@ Public Class FormUpdata
     Private Delegate Sub npDeleg(ByVal sProgress As NProgressBar, ByVal sValue As Integer)
     Private Launchloader As Boolean = False
     Private DownLoadComplete As Boolean = False
+    ' A failed download, reported to the updating thread so that it ends in its Catch.
+    Private DownloadError As Exception = Nothing
 
 
 #Region "FormLoad"
@@ -49,6 +51,7 @@ My.Application.Info.Version.Build.ToString & "." & My.Application.Info.Version.R
             While wDownloader.IsBusy = True
                 System.Threading.Thread.Sleep(500)
             End While
+            If DownloadError IsNot Nothing Then Throw DownloadError
             If System.IO.File.Exists(My.Application.Info.DirectoryPath & "\What is new.txt") Then
                 System.IO.File.Delete(My.Application.Info.DirectoryPath & "\What is new.txt")
             End If
@@ -79,6 +82,7 @@ My.Application.Info.Version.Build.ToString & "." & My.Application.Info.Version.R
 
                 While Not DownLoadComplete
                     System.Threading.Thread.Sleep(500)
+                    If DownloadError IsNot Nothing Then Throw DownloadError
                 End While
                 If SeekProcess("Uleupdata.exe") = True Then EndProcess("Uleupdata.exe")
                 If System.IO.File.Exists(My.Application.Info.DirectoryPath & "\Uleupdata.exe") Then System.IO.File.Delete(My.Application.Info.DirectoryPath & "\Uleupdata.exe")
@@ -113,6 +117,7 @@ My.Application.Info.Version.Build.ToString & "." & My.Application.Info.Version.R
         If e.Error Is Nothing AndAlso Object.Equals(e.UserState, "updata") Then
             DownLoadComplete = True
         End If
+        If e.Error IsNot Nothing Then DownloadError = e.Error
     End Sub
 
 
