@@ -13,13 +13,15 @@ Public Class EditorExitTests
     Public Sub AltXEndsTheEditor()
         Dim start As New ProcessStartInfo("mono", "uLrcEditor.exe") With {.WorkingDirectory = Suite, .UseShellExecute = False}
         start.EnvironmentVariables("MONO_PATH") = String.Join(":", Suite, Path.Combine(Suite, "Plugin"), Path.Combine(Suite, "Tools"))
+        ' Editor windows already on the display, such as the other tests', are not this editor's.
+        Dim others As String() = Xdotool("search --name ^uLrcEditor.").Split(CChar(vbLf))
         Using editor As Process = Process.Start(start)
-            ' The editor's window is there, and the tip window that InitLoad opens beside it.
             Dim window As String = ""
             Dim until As DateTime = DateTime.Now.AddSeconds(30)
-            While (window = "" Or Xdotool("search --name ^VelleVik.DailyTip$") = "") And DateTime.Now < until
+            While window = "" And DateTime.Now < until
                 Threading.Thread.Sleep(500)
-                window = Xdotool("search --name ^uLrcEditor.").Split(CChar(vbLf))(0)
+                window = Xdotool("search --name ^uLrcEditor.").Split(CChar(vbLf)).Except(others).FirstOrDefault
+                If window Is Nothing Then window = ""
             End While
             Assert.NotEqual("", window)
             ' Until the splash screen has gone, the key may reach it instead, so it is pressed again.
@@ -28,7 +30,9 @@ Public Class EditorExitTests
                 Xdotool("key alt+x")
                 If editor.WaitForExit(5000) Then Exit For
             Next
-            Assert.True(editor.HasExited)
+            Dim ended As Boolean = editor.HasExited
+            If Not ended Then editor.Kill()
+            Assert.True(ended)
         End Using
     End Sub
 End Class
