@@ -46,6 +46,8 @@ Public Class EditorUpdateTests
         Dim updater As String = Path.Combine(Started.Folder, "Uleupdata.exe")
         File.Delete(updater)
         Dim server As KeyValuePair(Of Process, String) = StartServer("@=1.0.1.0" & vbLf & "fixed things" & vbLf & "@=1.0.0.0" & vbLf)
+        ' The check looks for a running updater while other processes start and end.
+        Dim busy As Process = StartBusy()
         Try
             Run(Sub()
                     Dim update As FormUpdata = CheckUpdate(server.Value)
@@ -60,6 +62,7 @@ Public Class EditorUpdateTests
                 End Sub)
             Assert.Equal(File.ReadAllBytes(Path.Combine(Suite, "UpdateServer", "ulrcedit", "updata.cab")), File.ReadAllBytes(updater))
         Finally
+            busy.Kill()
             server.Key.Kill()
         End Try
     End Sub

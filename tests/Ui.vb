@@ -129,6 +129,20 @@ Friend Module Ui
         GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, New Object() {args})
     End Sub
 
+    ''' <summary>Runs xdotool on the display and gives back what it prints.</summary>
+    Public Function Xdotool(ByVal arguments As String) As String
+        Using tool As Process = Process.Start(New ProcessStartInfo("xdotool", arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Dim output As String = tool.StandardOutput.ReadToEnd
+            tool.WaitForExit()
+            Return output.Trim
+        End Using
+    End Function
+
+    ''' <summary>Keeps short-lived processes starting and ending, as on a busy machine, until it is killed.</summary>
+    Public Function StartBusy() As Process
+        Return Process.Start(New ProcessStartInfo("sh", "-c ""while :; do sleep 0.05 & sleep 0.001; done""") With {.UseShellExecute = False})
+    End Function
+
     ''' <summary>Raises a key press on a control, as the user's keyboard does.</summary>
     Public Sub PressKey(ByVal target As Control, ByVal keys As Keys)
         GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, New Object() {New KeyEventArgs(keys)})

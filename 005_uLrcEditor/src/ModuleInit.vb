@@ -195,9 +195,13 @@ Module ModuleInit
         ISProcessList = Process.GetProcesses()
         For i = 0 To ISProcessList.Length - 1
             ISProcess = ISProcessList(i)
-            If ISProcess.ProcessName = "Uleupdata.exe" Then
-                Return True
-            End If
+            ' A process that ended since the list was taken has no name to read; it is passed over.
+            Try
+                If ISProcess.ProcessName = "Uleupdata.exe" Then
+                    Return True
+                End If
+            Catch ex As InvalidOperationException
+            End Try
         Next
         Return False
     End Function
@@ -209,10 +213,13 @@ Module ModuleInit
         ISProcessList = Process.GetProcesses()
         For i = 0 To ISProcessList.Length - 1
             ISProcess = ISProcessList(i)
-            If ISProcess.ProcessName = "Uleupdata.exe" Then
-                ISProcess.Kill()
-                Exit Sub
-            End If
+            Try
+                If ISProcess.ProcessName = "Uleupdata.exe" Then
+                    ISProcess.Kill()
+                    Exit Sub
+                End If
+            Catch ex As InvalidOperationException
+            End Try
         Next
     End Sub
 
@@ -227,10 +234,13 @@ Module ModuleInit
             ISProcess = ISProcessList(i)
             ' ProcessName carries no extension, so the bare name is compared; only the first match
             ' is killed.
-            If ISProcess.ProcessName.ToLower() = "dailytip" Then
-                ISProcess.Kill()
-                Exit For
-            End If
+            Try
+                If ISProcess.ProcessName.ToLower() = "dailytip" Then
+                    ISProcess.Kill()
+                    Exit For
+                End If
+            Catch ex As InvalidOperationException
+            End Try
         Next
         ' Set before Application.Exit so a call made while forms close returns early.
         Exited = True
