@@ -167,6 +167,22 @@ Public Class EditorListTests
     End Sub
 
     <Fact>
+    Public Sub RowsSelectedWhileTheSourceIsHiddenAreHighlightedWhenItShows()
+        Run(Sub()
+                ShowTab(Editor.NDockingLyric)
+                Open("[00:01.00]one", "[00:02.00]two", "[00:03.00]three")
+                SelectRow(0)
+                SelectRow(1)
+                ShowTab(Editor.NDockingSource)
+                Dim source As RichTextBox = Editor.SourcePanel
+                source.Select(source.Text.IndexOf("]two") + 1, 3)
+                Assert.Equal(uLrcEditor.My.Settings.SourceColor.ToArgb, source.SelectionColor.ToArgb)
+                source.Select(source.Text.IndexOf("]one") + 1, 3)
+                Assert.Equal(uLrcEditor.My.Settings.DefaultSourceColor.ToArgb, source.SelectionColor.ToArgb)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub HeaderBoxesRewriteTheSourcePanel()
         Run(Sub()
                 Open("[ti:Old]", "[ar:Someone]", "[al:Disc]", "[by:Me]", "[00:01.00]one")

@@ -569,6 +569,9 @@ ReSelect:
             End If
             SourcePanel.SelectionColor = My.Settings.DefaultSourceColor
             SourcePanel.SelectionFont = My.Settings.DefaultSourceFont
+            ' Mono's RichTextBox misplaces a selection made over one that ends at a line break, so
+            ' the old one is cleared first.
+            SourcePanel.Select(0, 0)
 
             Dim TimeLine As String = TextTimeLine.Text
 

@@ -85,6 +85,26 @@ Namespace Nevron.UI.WinForm.Docking
             If panel.PrefferedState <> DockState.Hidden Then TabPages.Add(page)
         End Sub
 
+        ''' <summary>
+        ''' A rich text box on a page behind the front one gets its window at once: Mono's keeps the
+        ''' colours and fonts given to a selection only once it has one.
+        ''' </summary>
+        Protected Overrides Sub OnHandleCreated(ByVal e As EventArgs)
+            MyBase.OnHandleCreated(e)
+            For Each page As TabPage In TabPages
+                CreateRichTextHandles(page)
+            Next
+        End Sub
+
+        Private Shared Sub CreateRichTextHandles(ByVal parent As Control)
+            For Each child As Control In parent.Controls
+                If TypeOf child Is RichTextBox Then
+                    Dim handle As IntPtr = child.Handle
+                End If
+                CreateRichTextHandles(child)
+            Next
+        End Sub
+
         Friend Sub ShowPage(ByVal page As TabPage, ByVal shown As Boolean)
             If shown And Not TabPages.Contains(page) Then
                 TabPages.Add(page)
