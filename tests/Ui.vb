@@ -119,8 +119,12 @@ Friend Module Ui
         Return folder
     End Function
 
-    ''' <summary>Raises a control's file drop, as a drag from a file manager does.</summary>
+    ''' <summary>
+    ''' Raises a control's file drop, as a drag from a file manager does; Windows Forms raises drag
+    ''' events only on a control that allows drops.
+    ''' </summary>
     Public Sub DropFile(ByVal target As Control, ByVal path As String)
+        Assert.True(target.AllowDrop, target.Name & " takes no drop")
         Dim data As New DataObject(DataFormats.FileDrop, New String() {path})
         Dim args As New DragEventArgs(data, 0, 0, 0, DragDropEffects.All, DragDropEffects.None)
         Dim raise As MethodInfo = GetType(Control).GetMethod("OnDragEnter", BindingFlags.NonPublic Or BindingFlags.Instance)

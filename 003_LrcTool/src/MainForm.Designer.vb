@@ -45,6 +45,7 @@ Partial Class MainForm
         '
         'TextLrcFile
         '
+        Me.TextLrcFile.AllowDrop = True
         Me.TextLrcFile.Location = New System.Drawing.Point(12, 24)
         Me.TextLrcFile.Name = "TextLrcFile"
         Me.TextLrcFile.Palette.Scheme = Nevron.UI.WinForm.Controls.ColorScheme.Dark

@@ -888,6 +888,7 @@ Partial Public Class MainForm
         '
         'SourcePanel
         '
+        Me.SourcePanel.AllowDrop = True
         Me.SourcePanel.BackColor = System.Drawing.Color.FromArgb(CType(CType(245, Byte), Integer), CType(CType(245, Byte), Integer), CType(CType(245, Byte), Integer))
         Me.SourcePanel.BorderStyle = System.Windows.Forms.BorderStyle.None
         Me.SourcePanel.ContextMenuStrip = Me.SourceMenu
