@@ -43,7 +43,7 @@ Public Class EditorListTests
     End Sub
 
     <Fact>
-    Public Sub EditsByButtonEnterAndLiveAreUndoneAndRedone()
+    Public Sub EditsByButtonEnterAndLiveAreUndone()
         Run(Sub()
                 Open("[00:01.00]one", "[00:02.00]two")
                 DoCount = 0
@@ -58,13 +58,12 @@ Public Class EditorListTests
                 Click(Editor.MenuUndo)
                 Click(Editor.BarUndo)
                 Assert.Equal({"00:01.00|one", "00:02.00|two"}, Rows)
-                Click(Editor.MenuRedo)
-                Assert.Equal({"00:01.00|ONE", "00:02.00|two"}, Rows)
                 Editor.CheckrChange.Checked = True
                 SelectRow(1)
                 Editor.TextLyric.Text = "live"
+                Editor.ListLyric.SelectedIndex = 0
                 Editor.CheckrChange.Checked = False
-                Assert.Equal("00:02.00|live", Rows(1))
+                Assert.Equal({"00:01.00|one", "00:02.00|live"}, Rows)
                 Assert.Contains("[00:02.00]live", Editor.SourcePanel.Text)
             End Sub)
     End Sub

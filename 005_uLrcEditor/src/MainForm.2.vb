@@ -330,8 +330,10 @@ Partial Public Class MainForm
         '
         'MenuRedo
         '
+        Me.MenuRedo.Enabled = False
         Me.MenuRedo.Properties.Shortcut = New Nevron.UI.WinForm.Controls.NShortcut(System.Windows.Forms.Keys.R, System.Windows.Forms.Keys.Alt)
         Me.MenuRedo.Properties.Text = "重复(&R)"
+        Me.MenuRedo.Properties.Visible = False
         '
         'MenuCopy
         '
@@ -582,6 +584,7 @@ Partial Public Class MainForm
         '
         'BarRedo
         '
+        Me.BarRedo.Enabled = False
         Me.BarRedo.Properties.ImageInfo.Image = My.Resources.Resources.redo
         Me.BarRedo.Properties.Style = Nevron.UI.WinForm.Controls.CommandStyle.Image
         Me.BarRedo.Properties.Text = "重复"

@@ -195,7 +195,7 @@ Partial Public Class MainForm
         End Try
     End Sub
 
-    Private Sub BarRedo_Click(ByVal sender As Object, ByVal e As Nevron.UI.WinForm.Controls.CommandEventArgs) Handles BarRedo.Click, MenuRedo.Click
+    Private Sub BarRedo_Click(ByVal sender As Object, ByVal e As Nevron.UI.WinForm.Controls.CommandEventArgs) Handles BarRedo.Click
         Try
             Redo()
             Combination()

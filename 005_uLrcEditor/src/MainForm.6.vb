@@ -300,7 +300,7 @@ Partial Public Class MainForm
 
     '模仿ACT的时间和歌词更改后一起变
     Private Sub TextTimeLine_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextTimeLine.TextChanged
-        If CheckrChange.Checked And Not SysChange Then '功能关闭时不处理
+        If CheckrChange.Checked And Not SysChange And Not UserChange Then '功能关闭时不处理
             SaveDo()
             ' An invalid time leaves the list unchanged, but Combination still runs.
             If CheckTime(TextTimeLine.Text) = "OK" And ListTimeLine.SelectedIndex >= 0 Then
@@ -321,7 +321,7 @@ Partial Public Class MainForm
 
     '模仿ACT的时间和歌词更改后一起变
     Private Sub TextLyric_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextLyric.TextChanged
-        ' UserChange is checked here but not in TextTimeLine_TextChanged, so only a lyric reload
+        ' UserChange is checked here as in TextTimeLine_TextChanged, so a reload of either box
         ' caused by selection is ignored.
         If CheckrChange.Checked And Not SysChange And Not UserChange Then '功能关闭时不处理
             SaveDo()
