@@ -45,6 +45,10 @@ Public Class EditorFileTests
                 Click(Editor.nMenuLate2)
                 Assert.Equal({"00:01.00|one", "00:02.00|two"}, Rows)
                 Assert.Equal(first, Editor.nMenuLate1.Properties.Text)
+                ' A new lyric whose first save is cancelled leaves the list as it was.
+                Click(Editor.sMenuNew)
+                Click(Editor.MenuSave)
+                Assert.Equal({first, second}, File.ReadAllLines(Path.Combine(Started.Folder, "LateFile.uli")).Take(2))
             End Sub)
     End Sub
 

@@ -225,6 +225,8 @@ Module ModuleFormSub
     End Sub
     '记录最近文件的子程序
     Sub SaveLateFile(ByVal sLateFile As String)
+        ' A lyric that has no file yet, as after a cancelled first save, is not recorded.
+        If sLateFile = "" Then Exit Sub
         Try
             ' This is a relative path, so it is resolved against the current directory. It is
             ' created on the first save.
