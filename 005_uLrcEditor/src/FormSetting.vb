@@ -10,8 +10,9 @@ Public Class FormSetting
     End Sub
 
     Private Sub NButtonCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NButtonCancel.Click
-        ' The grid edits My.Settings directly, so the saved values are read back.
+        ' The grid edits My.Settings directly, so the saved values are read back and shown.
         My.Settings.Reload()
+        Me.PropertySettings.Refresh()
         Me.Close()
     End Sub
 End Class
