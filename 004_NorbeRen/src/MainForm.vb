@@ -17,10 +17,14 @@ Public Class MainForm
         ReadTip()
         ShowTip(My.Settings.Count)
         TextShowTip.Select(0, 0)
-        ' Advanced after showing, so the next start opens on the following tip; saved on exit.
+
+
+    End Sub
+
+    ' Advanced when the window closes, so the next start opens on the tip after the last one
+    ' shown; saved on exit.
+    Private Sub MainForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         My.Settings.Count += 1
-
-
     End Sub
 
     Private Sub ButtonPrevious_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonPrevious.Click
