@@ -59,7 +59,7 @@ Public Class LrcConverterTests
     Public Sub ConvertTextStripsTagsAndStampsOnTheClipboard()
         Run(Sub()
                 Form.Show()
-                Clipboard.SetText("[ti:Song][ar:Singer][offset:500]" & vbCrLf & "[00:01.00]one" & vbCrLf & "[00:02.50]two")
+                Clipboard.SetText("[ar:Singer][ti:Song][offset:500]" & vbCrLf & "[00:01.00]one" & vbCrLf & "[00:02.50]two")
                 Form.ButtonConvertText.PerformClick()
                 Assert.Equal(vbCrLf & "one" & vbCrLf & "two", Clipboard.GetText)
             End Sub)

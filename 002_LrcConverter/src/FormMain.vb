@@ -236,28 +236,26 @@ Public Class FormMain
         Try
             reString = LrcText
             If LrcText.IndexOf("[ti:") >= 0 Then
-                ' The length runs to the first "]" anywhere in the text, so the tag is removed
-                ' only when no "]" comes before it. Otherwise the length is negative and the Catch
-                ' returns the text as stripped so far.
-                reString = reString.Replace(reString.Substring(reString.IndexOf("[ti:"), reString.IndexOf("]") - reString.IndexOf("[ti:") + 1), "")
+                ' Each tag is cut from its "[" to the first "]" after it, wherever it stands.
+                reString = reString.Replace(reString.Substring(reString.IndexOf("[ti:"), reString.IndexOf("]", reString.IndexOf("[ti:")) - reString.IndexOf("[ti:") + 1), "")
             End If
 
             If reString.IndexOf("[ar:") >= 0 Then
-                reString = reString.Replace(reString.Substring(reString.IndexOf("[ar:"), reString.IndexOf("]") - reString.IndexOf("[ar:") + 1), "")
+                reString = reString.Replace(reString.Substring(reString.IndexOf("[ar:"), reString.IndexOf("]", reString.IndexOf("[ar:")) - reString.IndexOf("[ar:") + 1), "")
             End If
 
             If reString.IndexOf("[al:") >= 0 Then
-                reString = reString.Replace(reString.Substring(reString.IndexOf("[al:"), reString.IndexOf("]") - reString.IndexOf("[al:") + 1), "")
+                reString = reString.Replace(reString.Substring(reString.IndexOf("[al:"), reString.IndexOf("]", reString.IndexOf("[al:")) - reString.IndexOf("[al:") + 1), "")
 
             End If
 
             If reString.IndexOf("[by:") >= 0 Then
-                reString = reString.Replace(reString.Substring(reString.IndexOf("[by:"), reString.IndexOf("]") - reString.IndexOf("[by:") + 1), "")
+                reString = reString.Replace(reString.Substring(reString.IndexOf("[by:"), reString.IndexOf("]", reString.IndexOf("[by:")) - reString.IndexOf("[by:") + 1), "")
 
             End If
 
             If reString.IndexOf("[offset:") >= 0 Then
-                reString = reString.Replace(reString.Substring(reString.IndexOf("[offset:"), reString.IndexOf("]") - reString.IndexOf("[offset:") + 1), "")
+                reString = reString.Replace(reString.Substring(reString.IndexOf("[offset:"), reString.IndexOf("]", reString.IndexOf("[offset:")) - reString.IndexOf("[offset:") + 1), "")
 
             End If
 
