@@ -10,13 +10,7 @@ Public Class EditorExitTests
         Dim logs As String = Path.Combine(Suite, "Log")
         Dim oldLogs As String() = If(Directory.Exists(logs), Directory.GetFiles(logs), {})
         Using editor As Process = Process.Start(start)
-            Dim window As String = ""
-            Dim until As DateTime = DateTime.Now.AddSeconds(30)
-            While window = "" And DateTime.Now < until
-                Threading.Thread.Sleep(500)
-                window = Xdotool("search --name ^uLrcEditor.").Split(CChar(vbLf)).Except(others).FirstOrDefault
-                If window Is Nothing Then window = ""
-            End While
+            Dim window As String = WaitForWindow("^uLrcEditor.", others)
             Assert.NotEqual("", window)
             ' Until the splash screen has gone, the key may reach it instead, so it is pressed again.
             ' Meanwhile other processes start and end, as on a busy machine.

@@ -91,6 +91,26 @@ Public Class EditorToolTests
     End Sub
 
     <Fact>
+    Public Sub EditShowsTheLyricInTheTextEditorAndRereadsItsChangedLine()
+        Run(Sub() Open("[00:01.00]one", "[00:02.00]two"))
+        ' A person changes the last line in the text editor and closes its window.
+        Dim person As Threading.Tasks.Task = Threading.Tasks.Task.Run(
+            Sub()
+                Dim window As String = WaitForWindow("^song\.lrc ")
+                Xdotool("windowfocus --sync " & window)
+                Xdotool("key ctrl+End BackSpace")
+                Xdotool("type "" again""")
+                CloseWindow(window)
+            End Sub)
+        Run(Sub()
+                Click(Editor.BarEdit)
+                Assert.True(Editor.Visible)
+                Assert.Equal({"00:01.00|one", "00:02.00|two again"}, Rows)
+            End Sub)
+        person.Wait()
+    End Sub
+
+    <Fact>
     Public Sub TimesAreCheckedParsedAndFormatted()
         Assert.Equal("OK", CheckTime("01:23.45"))
         Assert.Equal("False", CheckTime("1:23.45"))

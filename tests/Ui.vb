@@ -142,6 +142,39 @@ Friend Module Ui
         End Using
     End Function
 
+    ''' <summary>The first window whose name matches and that is not one of the others, within 30 seconds; "" when none comes.</summary>
+    Public Function WaitForWindow(ByVal name As String, ByVal ParamArray others As String()) As String
+        Dim until As DateTime = DateTime.Now.AddSeconds(30)
+        Do
+            Thread.Sleep(500)
+            Dim window As String = Xdotool("search --name " & name).Split(CChar(vbLf)).Except(others).FirstOrDefault
+            If window <> "" Then Return window
+        Loop While DateTime.Now < until
+        Return ""
+    End Function
+
+    Private Declare Function XOpenDisplay Lib "libX11.so.6" (ByVal name As IntPtr) As IntPtr
+    Private Declare Function XInternAtom Lib "libX11.so.6" (ByVal display As IntPtr, ByVal name As String, ByVal onlyIfExists As Boolean) As IntPtr
+    Private Declare Function XSendEvent Lib "libX11.so.6" (ByVal display As IntPtr, ByVal window As IntPtr, ByVal propagate As Boolean, ByVal mask As IntPtr, ByVal message As Long()) As Integer
+    Private Declare Function XCloseDisplay Lib "libX11.so.6" (ByVal display As IntPtr) As Integer
+
+    ''' <summary>
+    ''' Asks a window to close, as a window manager's close button does (WM_DELETE_WINDOW): the
+    ''' display has no window manager, and this xdotool can only destroy a window.
+    ''' </summary>
+    Public Sub CloseWindow(ByVal window As String)
+        Dim display As IntPtr = XOpenDisplay(IntPtr.Zero)
+        ' An XClientMessageEvent: type, serial, send_event, display, window, message_type, format, data.
+        Dim message(23) As Long
+        message(0) = 33
+        message(4) = Long.Parse(window)
+        message(5) = XInternAtom(display, "WM_PROTOCOLS", False).ToInt64
+        message(6) = 32
+        message(7) = XInternAtom(display, "WM_DELETE_WINDOW", False).ToInt64
+        XSendEvent(display, New IntPtr(message(4)), False, IntPtr.Zero, message)
+        XCloseDisplay(display)
+    End Sub
+
     ''' <summary>Keeps short-lived processes starting and ending, as on a busy machine, until it is killed.</summary>
     Public Function StartBusy() As Process
         Return Process.Start(New ProcessStartInfo("sh", "-c ""while :; do sleep 0.05 & sleep 0.001; done""") With {.UseShellExecute = False})

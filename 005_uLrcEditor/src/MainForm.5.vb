@@ -321,24 +321,26 @@ Partial Public Class MainForm
     Private Sub BarEdit_Click(ByVal sender As Object, ByVal e As Nevron.UI.WinForm.Controls.CommandEventArgs) Handles BarEdit.Click
         Dim proc As New Process
         Dim strFilePath As String
-        Dim EditorCommand As String = "Plugin\Editor.exe """ & LyricFile & """"
+        Dim EditorCommand As String = My.Application.Info.DirectoryPath & "\Plugin\Editor.exe """ & LyricFile & """"
         proc.StartInfo.FileName = LyricFile
         Try
-            ' Plugin\Editor.exe is a relative path, resolved against the working directory. When
+            ' Plugin\Editor.exe lies in the program's Plugin folder, as the other plug-ins do. When
             ' it is missing, notepad.exe from the folder above the system directory is copied
             ' there first. For example, C:\Windows\System32 gives C:\Windows\notepad.exe.
-            If System.IO.File.Exists("Plugin\Editor.exe") = False Then
+            If System.IO.File.Exists(My.Application.Info.DirectoryPath & "\Plugin\Editor.exe") = False Then
                 Dim strSysDir As String = Environment.SystemDirectory
                 strFilePath = strSysDir.Substring(0, strSysDir.LastIndexOf("\")) & "\notepad.exe"
-                System.IO.File.Copy(strFilePath, "Plugin\Editor.exe")
+                System.IO.File.Copy(strFilePath, My.Application.Info.DirectoryPath & "\Plugin\Editor.exe")
                 Me.Hide()
-                ' Wait = True blocks until the editor closes. The form stays hidden until then,
-                ' and afterwards the lyric file is read again.
+                Application.DoEvents()
+                ' Wait = True blocks until the editor closes, so the hide is let take effect first.
+                ' The form stays hidden until then, and afterwards the lyric file is read again.
                 Shell(EditorCommand, AppWinStyle.NormalFocus, True)
                 RefreshLyric()
                 Me.Visible = True
             Else
                 Me.Hide()
+                Application.DoEvents()
                 Shell(EditorCommand, AppWinStyle.NormalFocus, True)
                 RefreshLyric()
                 Me.Visible = True
