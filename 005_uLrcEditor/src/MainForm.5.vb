@@ -333,8 +333,8 @@ Partial Public Class MainForm
                 System.IO.File.Copy(strFilePath, My.Application.Info.DirectoryPath & "\Plugin\Editor.exe")
                 Me.Hide()
                 Application.DoEvents()
-                ' Wait = True blocks until the editor closes, so the hide is let take effect first.
-                ' The form stays hidden until then, and afterwards the lyric file is read again.
+                ' DoEvents lets the hide take effect before Wait = True blocks until the editor
+                ' closes. The form stays hidden until then, and afterwards the lyric file is read again.
                 Shell(EditorCommand, AppWinStyle.NormalFocus, True)
                 RefreshLyric()
                 Me.Visible = True
