@@ -245,6 +245,8 @@ Module ModuleInit
         ' Set before Application.Exit so a call made while forms close returns early.
         Exited = True
         OLog("退出程序:保存Log,结束所有线程")
+        ' The tray icon and its balloon go while the display is still open.
+        MainForm.NotifyShow.Dispose()
         Application.Exit()
     End Sub
 
