@@ -115,12 +115,13 @@ Public Class EditorMediaTests
                 Editor.TextMedia.Text = media
                 Click(Editor.BarPlay)
                 Pause(1000)
-                Click(Editor.BarTimeShow)
-                Click(Editor.BarTimeShow)
-                Assert.Equal({"r1", "r2"}, Rows.Skip(1).Select(Function(row) row.Split("|"c)(1)))
+                For i As Integer = 1 To 4
+                    Click(Editor.BarTimeShow)
+                Next
+                Assert.Equal({"r1", "r2", "r3", " "}, Rows.Skip(1).Select(Function(row) row.Split("|"c)(1)))
                 Assert.All(Rows.Skip(1), Sub(row) Assert.Equal("OK", CheckTime(row.Split("|"c)(0))))
                 Messages.Clear()
-                For i As Integer = 1 To 20
+                For i As Integer = 1 To 18
                     Click(Editor.BarTimeShow)
                 Next
                 Assert.Equal({"您为非注册用户,每次启动程序仅能使用15次此功能"}, Messages)

@@ -60,9 +60,9 @@ Module ModuleFormSub
                 MainForm.ListTimeLine.Items.Add(MainForm.TextTimeLine.Text)
                 If My.Settings.AddingFrom = 1 Then
                     If MainForm.NListReady.Items.Count > 0 Then
-                        ' Prepared lines are used only while the lyric list is shorter than the
-                        ' prepared list. After that, blank lyrics are added.
-                        If MainForm.ListLyric.Items.Count < MainForm.NListReady.Items.Count Then
+                        ' Prepared lines are used only while the lyric list, less its header
+                        ' row, is shorter than the prepared list. After that, blank lyrics are added.
+                        If MainForm.ListLyric.Items.Count - 1 < MainForm.NListReady.Items.Count Then
                             MainForm.ListLyric.Items.Add(MainForm.NListReady.Items.Item(MainForm.ListTimeLine.Items.Count - 2))
                             ' ReadySelect advances only if another prepared line exists, so the
                             ' highlight stays on the last one.
