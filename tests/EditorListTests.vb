@@ -69,6 +69,28 @@ Public Class EditorListTests
     End Sub
 
     <Fact>
+    Public Sub LiveEditsAreUndoneStepByStepAndRowClicksAddNoUndo()
+        Run(Sub()
+                Open("[00:01.00]one", "[00:02.00]two", "[00:03.00]three")
+                Editor.CheckrChange.Checked = True
+                DoCount = 0
+                UndoTimes = 0
+                SelectRow(0)
+                Editor.TextLyric.Text = "uno"
+                Editor.TextTimeLine.Text = "00:01.50"
+                Editor.ListLyric.SelectedIndex = 1
+                SelectRow(0)
+                Assert.Equal({"00:01.50|uno", "00:02.00|two", "00:03.00|three"}, Rows)
+                Click(Editor.BarUndo)
+                Assert.Equal({"00:01.00|uno", "00:02.00|two", "00:03.00|three"}, Rows)
+                Click(Editor.BarUndo)
+                Click(Editor.BarUndo)
+                Editor.CheckrChange.Checked = False
+                Assert.Equal({"00:01.00|one", "00:02.00|two", "00:03.00|three"}, Rows)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub UpDownLocateAndSortReorderRows()
         Run(Sub()
                 Open("[00:03.00]c", "[00:01.00]a", "[00:02.00]b", "[00:05.00]d")

@@ -554,6 +554,8 @@ ReSelect:
             End If
             UserChange = True
             ListLyric.SelectedIndex = ListTimeLine.SelectedIndex
+            ' The lyric list's handler lowers it when it ends, so it is raised again.
+            UserChange = True
             TextTimeLine.Text = ListTimeLine.Items(ListTimeLine.SelectedIndex).Text
 
             Dim LineLength As Integer

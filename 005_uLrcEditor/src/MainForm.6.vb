@@ -130,11 +130,13 @@ Partial Public Class MainForm
             ' Skip while the lists are being changed by code, so the text box is not reloaded
             ' mid-update.
             If ListItemChanging = True Then Exit Sub
-            ' UserChange is raised only around the TextLyric assignment. This stops
+            ' UserChange is raised around the TextLyric assignment. This stops
             ' TextLyric_TextChanged from treating the reload as an edit and writing it back.
             UserChange = True
             ListTimeLine.SelectedIndex = ListLyric.SelectedIndex
 
+            ' The time list's handler lowers it when it ends, so it is raised again.
+            UserChange = True
             TextLyric.Text = ListLyric.Items(ListLyric.SelectedIndex).Text
             UserChange = False
         Catch ex As Exception
