@@ -28,6 +28,7 @@ Public Class EditorToolTests
                 search.NComboEnd.Text = "00:04.00"
                 search.NButtonInstead.PerformClick()
                 Assert.Equal({"00:01.00|Love one", "00:02.00|two", "00:03.00|like three", "00:04.00|four"}, Rows)
+                Assert.Contains("[00:03.00]like three", Editor.SourcePanel.Text)
                 search.NComboStart.SelectedIndex = 0
                 search.NComboEnd.SelectedIndex = 1
                 search.NComboCopyStart.SelectedIndex = 2

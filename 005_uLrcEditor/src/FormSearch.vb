@@ -54,6 +54,7 @@ Public Class FormSearch
                 End If
             Next
             MainForm.ListLyric.EndUpdate()
+            Combination()
         Catch ex As Exception
             OLog("替换时发生错误:" & ex.Message)
         End Try
