@@ -27,6 +27,9 @@ Public Class ID3RenamerTests
         WriteMp3(Path.Combine(folder, "track01.mp3"), "Song", "Singer", "Album", "2008")
         WriteMp3(Path.Combine(folder, "TRACK02.MP3"), "Other: Song?", "Band", "Album", "2009")
         File.WriteAllText(Path.Combine(folder, "notes.txt"), "kept")
+        ' Neither a file without a tag nor one too short to hold one stops the batch or loses its name.
+        File.WriteAllBytes(Path.Combine(folder, "a-untagged.mp3"), New Byte(299) {})
+        File.WriteAllBytes(Path.Combine(folder, "b-short.mp3"), New Byte(9) {})
         Run(Sub()
                 Form.Show()
                 Form.NTextFolder.Text = folder
@@ -34,8 +37,9 @@ Public Class ID3RenamerTests
                 Assert.Equal("|Artist| - |Title| (|Year|)", Form.NTextName.Text)
                 Form.NButtonRename.PerformClick()
                 Assert.Contains("被重命名为", Form.NTextLog.Text)
+                Assert.Contains("没有ID3v1标签", Form.NTextLog.Text)
             End Sub)
-        Assert.Equal({"Band - Other Song (2009).mp3", "Singer - Song (2008).mp3", "notes.txt"},
+        Assert.Equal({"Band - Other Song (2009).mp3", "Singer - Song (2008).mp3", "a-untagged.mp3", "b-short.mp3", "notes.txt"},
                      Directory.GetFiles(folder).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f, StringComparer.Ordinal).ToArray)
     End Sub
 
@@ -64,6 +68,12 @@ Public Class ID3RenamerTests
         Dim tiny As String = Path.Combine(folder, "tiny.mp3")
         File.WriteAllBytes(tiny, New Byte(9) {})
         Assert.Equal("Error", ModFunction.ID3v1Loader(tiny)(0))
+        ' A file another program holds open for reading is still read.
+        Dim tagged As String = Path.Combine(folder, "held.mp3")
+        WriteMp3(tagged, "Held", "", "", "")
+        Using held As New FileStream(tagged, FileMode.Open, FileAccess.Read, FileShare.Read)
+            Assert.Equal("Held", ModFunction.ID3v1Loader(tagged)(0))
+        End Using
         Assert.Equal("ab c", ModFunction.RipName("a""\:<b> |?*/c"))
         Assert.Contains("重命名失败", CStr(ModFunction.TryRename(Path.Combine(folder, "none.mp3"), "x.mp3")))
     End Sub

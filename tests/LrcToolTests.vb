@@ -30,8 +30,10 @@ Public Class LrcToolTests
     <Fact>
     Public Sub ADroppedFileIsShiftedEarlierNotBelowZeroAndSavedBack()
         Dim folder As String = NewFolder()
-        Dim source As String = Path.Combine(folder, "song.lrc")
-        File.WriteAllLines(source, {"[ti:Drop]", "[ar:Singer]", "[00:00.50]one", "[00:10.00]two", "[MediaFile]=" & source})
+        Dim source As String = Path.Combine(folder, "song.LRC")
+        File.WriteAllLines(source, {"[ti:Drop]", "[ar:Singer]", "[offset:300]", "[00:00.50]one", "[00:10.00]two", "[MediaFile]=" & source})
+        Dim plain As String = Path.Combine(folder, "plain.lrc")
+        File.WriteAllLines(plain, {"[00:01.00]x"})
         Run(Sub()
                 Form.Show()
                 Form.TextLrcFile.Text = Path.Combine(folder, "missing.lrc")
@@ -45,8 +47,38 @@ Public Class LrcToolTests
                 Form.ButtonStart.PerformClick()
                 Assert.Equal("调整完成", Form.LabelNotice.Text)
                 Form.ButtonSave.PerformClick()
+                Assert.Equal("已存储到源文件", Form.LabelNotice.Text)
+                ' The next file has no tags or media line of its own.
+                Form.TextLrcFile.Text = plain
+                Form.ButtonStart.PerformClick()
+                Form.ButtonSave.PerformClick()
             End Sub)
-        Assert.Equal({"[ti:Drop]", "[ar:Singer]", "[al:]", "[by:]", "[offset:500]", "[00:00.00]one", "[00:09.00]two", "[MediaFile]=" & source}, File.ReadAllLines(source))
+        Assert.Equal({"[ti:Drop]", "[ar:Singer]", "[al:]", "[by:]", "[offset:300]", "[00:00.00]one", "[00:09.00]two", "[MediaFile]=" & source}, File.ReadAllLines(source))
+        Assert.Equal({"[ti:]", "[ar:]", "[al:]", "[by:]", "[offset:500]", "[00:00.00]x"}, File.ReadAllLines(plain))
+    End Sub
+
+    <Fact>
+    Public Sub ABeginLinePastTheEndABadFileOrSavePathIsReportedAndNotCalledDone()
+        Dim folder As String = NewFolder()
+        Dim source As String = Path.Combine(folder, "song.lrc")
+        File.WriteAllLines(source, {"[00:01.00]one", "[00:02.00]two"})
+        Run(Sub()
+                Form.Show()
+                Form.TextLrcFile.Text = source
+                Form.TextTAMMS.Text = ""
+                Form.TextTASEC.Text = "1"
+                Form.TextBegin.Text = "2"
+                Form.ButtonStart.PerformClick()
+                Assert.StartsWith("调整失败", Form.LabelNotice.Text)
+                Form.TextLrcFile.Text = Path.Combine(folder, "missing", "song.lrc")
+                Form.ButtonSave.PerformClick()
+                Assert.StartsWith("存储失败", Form.LabelNotice.Text)
+                File.WriteAllLines(source, {"[00:01.00]one", "bad", "[00:02.00]two"})
+                Form.TextLrcFile.Text = source
+                Form.TextBegin.Text = "0"
+                Form.ButtonStart.PerformClick()
+                Assert.StartsWith("读取失败", Form.LabelNotice.Text)
+            End Sub)
     End Sub
 
     <Fact>

@@ -41,6 +41,13 @@ Public Class MainForm
                 ' Lower-cased so that ".MP3" also matches.
                 If My.Computer.FileSystem.GetFileInfo(CurrentFile).Extension.ToLower = ".mp3" Then
                     FileData = ModFunction.ID3v1Loader(CurrentFile)
+                    ' A file without a tag (every field Nothing) or one that could not be read
+                    ' ("Error" and its message) keeps its name, and the log says why.
+                    If FileData(0) Is Nothing OrElse FileData(0) = "Error" Then
+                        NTextLog.Text &= My.Computer.FileSystem.GetName(CurrentFile) & Environment.NewLine & "重命名失败" & Environment.NewLine & _
+                        If(FileData(0) Is Nothing, "没有ID3v1标签", FileData(1)) & Environment.NewLine & "---------------" & Environment.NewLine
+                        Continue For
+                    End If
 
                     NewName = NTextName.Text
                     ' An empty pattern falls back to the title alone.
@@ -60,6 +67,7 @@ Public Class MainForm
             Next
 
         Catch ex As Exception
+            NTextLog.Text &= "重命名中断" & Environment.NewLine & ex.Message & Environment.NewLine
         End Try
     End Sub
 

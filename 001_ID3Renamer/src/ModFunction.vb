@@ -16,7 +16,7 @@ Module ModFunction
             Dim TmpFileStream As System.IO.FileStream
             Dim FL As Long = My.Computer.FileSystem.GetFileInfo(FileName).Length
 
-            TmpFileStream = New System.IO.FileStream(FileName, IO.FileMode.Open)
+            TmpFileStream = New System.IO.FileStream(FileName, IO.FileMode.Open, IO.FileAccess.Read)
             Dim BinStream As New System.IO.BinaryReader(TmpFileStream, Encoding.Default)
             ' The ID3v1 tag is the last 128 bytes, so a 5,000,000-byte file is read from
             ' 4,999,872. A file under 128 bytes gives a negative position, which throws and lands

@@ -4,7 +4,7 @@ Public Class FormMain
     Dim LogText As String = ""
     Dim TargetFolder As String = ""
     ''' <summary>
-    ''' These keep the last value read, so a file without a tag reuses the previous file's value.
+    ''' The tags of the file being converted; Converter empties them before each file.
     ''' </summary>
     Public Lrcti As String
     Public Lrcar As String
@@ -63,9 +63,8 @@ Public Class FormMain
                         Continue For
                     End If
                 End If
-                ' A name without a dot throws here, and the outer Catch ends the whole run without
-                ' the log prompt. The comparison is case-sensitive.
-                If FileName.Substring(FileName.LastIndexOf(".")) = ".lrc" Then
+                ' A name without an extension is passed over, and ".LRC" counts as ".lrc".
+                If IO.Path.GetExtension(FileName).ToLower = ".lrc" Then
                     If CheckTip.Checked = True Then
                         If MsgBox("是否转换" & FileName.Substring(FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1), MsgBoxStyle.YesNo, "Converting") <> MsgBoxResult.Yes Then
                             SubLog(FileName.Substring(FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1) & "转换被用户取消")
@@ -86,10 +85,15 @@ Public Class FormMain
                     ' overwrites it.
                     If Not System.IO.File.Exists(TargetFolder & "\" & FileName.Substring(FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1, FileName.LastIndexOf(".") - FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) - 1) & ".txt") Then
                         Dim target As String = TargetFolder & "\" & FileName.Substring(FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1, FileName.LastIndexOf(".") - FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) - 1) & ".txt"
-                        Dim writer As New System.IO.StreamWriter(target)
-                        writer.Write(LrcTxt)
-                        writer.Close()
-                        SubLog(FileName.Substring(FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1) & "转换成功")
+                        ' A target that cannot be written fails this file alone, and the log says why.
+                        Try
+                            Dim writer As New System.IO.StreamWriter(target)
+                            writer.Write(LrcTxt)
+                            writer.Close()
+                            SubLog(FileName.Substring(FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1) & "转换成功")
+                        Catch ex As Exception
+                            SubLog(FileName.Substring(FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1) & "转换失败:" & ex.Message)
+                        End Try
                     Else
                         SubLog(FileName.Substring(FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1) & "文件已存在")
                     End If
@@ -117,26 +121,30 @@ Public Class FormMain
             For n As Integer = 0 To LrcChar.Length - 1
                 LrcChar(n) = "<@!-!@>"
             Next
+            ' Nor does a file without a tag take the previous file's.
+            Lrcti = Nothing
+            Lrcar = Nothing
+            Lrcal = Nothing
+            Lrcby = Nothing
             Dim reader As New System.IO.StreamReader(sFile, System.Text.Encoding.Default)
             Dim LrcText As String = ""
             Dim TempLine As String = reader.ReadLine
             Dim i As Integer = 0
             While TempLine <> ""
-                ' Matches the tag name anywhere after the first character, and the first matching
-                ' branch wins, so a lyric line containing "ti:" is read as the title.
-                If TempLine.IndexOf("ti:") > 0 Then
+                ' A tag starts its line, so a lyric line containing "ti:" stays a lyric.
+                If TempLine.IndexOf("[ti:") = 0 Then
                     Lrcti = TempLine.Replace("[ti:", "")
                     Lrcti = Lrcti.Replace("]", "")
-                ElseIf TempLine.IndexOf("ar:") > 0 Then
+                ElseIf TempLine.IndexOf("[ar:") = 0 Then
                     Lrcar = TempLine.Replace("[ar:", "")
                     Lrcar = Lrcar.Replace("]", "")
-                ElseIf TempLine.IndexOf("al:") > 0 Then
+                ElseIf TempLine.IndexOf("[al:") = 0 Then
                     Lrcal = TempLine.Replace("[al:", "")
                     Lrcal = Lrcal.Replace("]", "")
-                ElseIf TempLine.IndexOf("by:") > 0 Then
+                ElseIf TempLine.IndexOf("[by:") = 0 Then
                     Lrcby = TempLine.Replace("[by:", "")
                     Lrcby = Lrcby.Replace("]", "")
-                ElseIf TempLine.IndexOf("offset:") > 0 Then
+                ElseIf TempLine.IndexOf("[offset:") = 0 Then
                     'Lrc不进行偏移设置
                 Else
                     If TempLine.IndexOf("[MediaFile]=") >= 0 Then
@@ -147,11 +155,9 @@ Public Class FormMain
                             CurrentMedia = MediaFile
                         End If
                     Else
-                        ' Drops a fixed 10 characters, the length of one "[mm:ss.xx]" tag, so
-                        ' "[01:23.45]Hello" gives "Hello". A second timestamp on the same line
-                        ' stays. A line shorter than 10 characters throws, and the whole file
-                        ' becomes the error text.
-                        LrcChar(i) = TempLine.Substring(10)
+                        ' Drops every time tag that leads the line, with two or three fraction
+                        ' digits, so "[01:23.45]Hello" and "[01:23.456][02:00.00]Hello" give "Hello".
+                        LrcChar(i) = System.Text.RegularExpressions.Regex.Replace(TempLine, "^(\[\d+:\d+(\.\d+)?\])+", "")
                         i += 1
                     End If
                 End If
@@ -213,11 +219,16 @@ Public Class FormMain
                 End If
                 ' Only the top level of the folder is read, with no size limit, prompt or log.
                 For Each FileName As String In System.IO.Directory.GetFiles(TextConvertFolder.Text)
-                    If FileName.Substring(FileName.LastIndexOf(".")) = ".lrc" Then
+                    If IO.Path.GetExtension(FileName).ToLower = ".lrc" Then
                         Dim LrcTxt As String = Converter(FileName)
-                        Dim writer As New System.IO.StreamWriter(TargetFolder & "\" & FileName.Substring(FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1, FileName.LastIndexOf(".") - FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) - 1) & ".txt")
-                        writer.Write(LrcTxt)
-                        writer.Close()
+                        ' A target that cannot be written is named, and the other files go on.
+                        Try
+                            Dim writer As New System.IO.StreamWriter(TargetFolder & "\" & FileName.Substring(FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1, FileName.LastIndexOf(".") - FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) - 1) & ".txt")
+                            writer.Write(LrcTxt)
+                            writer.Close()
+                        Catch ex As Exception
+                            MsgBox(FileName.Substring(FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1) & "转换失败:" & ex.Message, MsgBoxStyle.OkOnly, "Converting")
+                        End Try
 
                     End If
                 Next
@@ -259,9 +270,9 @@ Public Class FormMain
 
             End If
 
-            ' Matches exactly two fraction digits, so "[00:01.234]" leaves "[4]". This must run
-            ' before the "[]" removal, which only cleans up the brackets left here.
-            reString = System.Text.RegularExpressions.Regex.Replace(reString, "\d\d:\d\d\.\d\d", "")
+            ' Matches two or three fraction digits, so "[00:01.23]" and "[00:01.234]" both leave
+            ' "[]". This must run before the "[]" removal, which only cleans up the brackets left here.
+            reString = System.Text.RegularExpressions.Regex.Replace(reString, "\d\d:\d\d\.\d\d\d?", "")
             reString = reString.Replace("[]", "")
             Return reString
         Catch ex As Exception

@@ -44,23 +44,24 @@ Public Class MainForm
     End Sub
 
     Private Sub ButtonStart_Click(sender As System.Object, e As System.EventArgs) Handles ButtonStart.Click
-        TimeAdjust()    ' <--ModOuter
-        ' Set only after TimeAdjust returns, so an exception there leaves the old notice.
-        Me.LabelNotice.Text = "调整完成"
+        If TimeAdjust() Then    ' <--ModOuter
+            ' Set only when TimeAdjust succeeds; a failure leaves its own notice.
+            Me.LabelNotice.Text = "调整完成"
+        End If
     End Sub
 
 
     Private Sub ButtonSave_Click(sender As System.Object, e As System.EventArgs) Handles ButtonSave.Click
-        LrcSave(Me.TextLrcFile.Text)    ' <--ModOuter
-        Me.LabelNotice.Text = "已存储到源文件"
+        If LrcSave(Me.TextLrcFile.Text) Then    ' <--ModOuter
+            Me.LabelNotice.Text = "已存储到源文件"
+        End If
     End Sub
 
     Private Sub ButtonSaveAs_Click(sender As System.Object, e As System.EventArgs) Handles ButtonSaveAs.Click
         If Me.SaveAs.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-            LrcSave(Me.SaveAs.FileName)
             ' The line break puts the path on its own line, because LabelNotice wraps at 270
             ' pixels wide.
-            Me.LabelNotice.Text = "已存储到" & vbNewLine & Me.SaveAs.FileName
+            If LrcSave(Me.SaveAs.FileName) Then Me.LabelNotice.Text = "已存储到" & vbNewLine & Me.SaveAs.FileName
         End If
     End Sub
 

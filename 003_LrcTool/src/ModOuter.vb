@@ -10,8 +10,9 @@ Module ModOuter
     Public Lrcoff As String = "500"
     Public CurrentMedia As String = ""
 
-    Public Sub ReadTime()
-
+    Public Function ReadTime() As Boolean
+        ' Outside the Try, so that a read that fails is closed in the Catch.
+        Dim FileReader As System.IO.StreamReader = Nothing
         Try
             Dim sLine As String
             Dim aFile As String
@@ -19,32 +20,38 @@ Module ModOuter
             aFile = MainForm.TextLrcFile.Text
             If (System.IO.File.Exists(aFile) = False) Then
                 MainForm.LabelNotice.Text = "文件不存在"
-                Return
+                Return False
             End If
+            ' A file without some tags or the media line keeps none of an earlier file's.
+            Lrcti = Nothing
+            Lrcar = Nothing
+            Lrcal = Nothing
+            Lrcby = Nothing
+            Lrcoff = "500"
+            CurrentMedia = ""
 
-            Dim FileReader As New System.IO.StreamReader(aFile, System.Text.Encoding.Default)
+            FileReader = New System.IO.StreamReader(aFile, System.Text.Encoding.Default)
             sLine = FileReader.ReadLine()
             Dim ssFILE As String
             i = 0
             ' Reading stops at the first empty line or at end of file. Up to two blank lines in a
             ' row are skipped below, so a third consecutive blank line ends the read.
             Do Until sLine = ""
-                ' The tag text must sit after the first character, so "[ti:" matches at index 1.
-                ' Any line containing "ti:" past its start is taken as the title.
-                If (sLine.IndexOf("ti:") > 0) Then
+                ' A tag starts its line, so a lyric that contains "ti:" stays a lyric.
+                If (sLine.IndexOf("[ti:") = 0) Then
 
                     Lrcti = sLine.Replace("[ti:", "")
                     Lrcti = Lrcti.Replace("]", "")
-                ElseIf (sLine.IndexOf("ar:") > 0) Then
+                ElseIf (sLine.IndexOf("[ar:") = 0) Then
                     Lrcar = sLine.Replace("[ar:", "")
                     Lrcar = Lrcar.Replace("]", "")
-                ElseIf (sLine.IndexOf("al:") > 0) Then
+                ElseIf (sLine.IndexOf("[al:") = 0) Then
                     Lrcal = sLine.Replace("[al:", "")
                     Lrcal = Lrcal.Replace("]", "")
-                ElseIf (sLine.IndexOf("by:") > 0) Then
+                ElseIf (sLine.IndexOf("[by:") = 0) Then
                     Lrcby = sLine.Replace("[by:", "")
                     Lrcby = Lrcby.Replace("]", "")
-                ElseIf (sLine.IndexOf("offset:") > 0) Then
+                ElseIf (sLine.IndexOf("[offset:") = 0) Then
                     Lrcoff = sLine.Replace("[offset:", "")
                     Lrcoff = Lrcoff.Replace("]", "")
                 ElseIf (sLine.IndexOf("[MediaFile]=") >= 0) Then
@@ -56,8 +63,7 @@ Module ModOuter
                     End If
                 Else
                     ' A timed line is taken as a 10-character "[mm:ss.xx]" stamp followed by the
-                    ' text. A shorter line throws and ends the read, keeping the lines read so
-                    ' far.
+                    ' text. A shorter line throws and ends the read, which the notice reports.
                     LrcChar(i) = sLine.Substring(10)
                     TimeLine(i) = sLine.Substring(0, 10)
                     TimeLine(i) = TimeLine(i).Replace("[", "")
@@ -70,19 +76,21 @@ Module ModOuter
                 If (sLine = "") Then sLine = FileReader.ReadLine()
             Loop
             FileReader.Close()
-
+            Return True
 
         Catch ex As Exception
-
+            If FileReader IsNot Nothing Then FileReader.Close()
+            MainForm.LabelNotice.Text = "读取失败" & vbNewLine & ex.Message
+            Return False
         End Try
 
-    End Sub
+    End Function
 
 
-    Public Sub TimeAdjust()
+    Public Function TimeAdjust() As Boolean
         ' Rereads the file first, so each shift applies to the saved times rather than to an
-        ' earlier shift.
-        ReadTime()
+        ' earlier shift; a file that fails to read is not adjusted.
+        If Not ReadTime() Then Return False
         Try
             Dim msAJ As Integer
             Dim CurrTime As Integer
@@ -100,17 +108,21 @@ Module ModOuter
             End If
             If MainForm.TextBegin.Text = "" Then MainForm.TextBegin.Text = 0
             BGLINE = CInt(MainForm.TextBegin.Text)
+            ' A begin line past the last timed line would adjust nothing.
+            If BGLINE > EDLINE Then Throw New IndexOutOfRangeException()
             ' The begin line is a zero-based index into the timed lines.
             For i = BGLINE To EDLINE
                 CurrTime = CInt(TimeToInt(TimeLine(i)) + msAJ)
                 If CurrTime < 0 Then CurrTime = 0
                 TimeLine(i) = CStr(TimeToString(CurrTime))
             Next
+            Return True
         Catch ex As Exception
-
+            MainForm.LabelNotice.Text = "调整失败" & vbNewLine & ex.Message
+            Return False
         End Try
 
-    End Sub
+    End Function
 
     ''' <summary>
     ''' For example, "01:02.03" gives 6000 + 200 + 3 = 6203. Malformed input gives 0.
@@ -168,19 +180,19 @@ Module ModOuter
     End Function
 
 
-    Public Sub LrcSave(ByVal AsName As String)
+    Public Function LrcSave(ByVal AsName As String) As Boolean
         Try
             Dim i As Integer
             Dim EDLINE As Integer = TotalLine - 1
             Dim fileWriter As System.IO.StreamWriter
-            ' Adds ".lrc" unless the name already ends with exactly ".lrc", in lowercase.
-            If AsName.LastIndexOf(".") < 0 OrElse AsName.Substring(AsName.LastIndexOf(".")) <> ".lrc" Then AsName += ".lrc"
+            ' Adds ".lrc" unless the name already ends with ".lrc", in any case.
+            If AsName.LastIndexOf(".") < 0 OrElse AsName.Substring(AsName.LastIndexOf(".")).ToLower <> ".lrc" Then AsName += ".lrc"
             fileWriter = New System.IO.StreamWriter(AsName)
             fileWriter.WriteLine("[ti:" & Lrcti & "]")
             fileWriter.WriteLine("[ar:" & Lrcar & "]")
             fileWriter.WriteLine("[al:" & Lrcal & "]")
             fileWriter.WriteLine("[by:" & Lrcby & "]")
-            fileWriter.WriteLine("[offset:500]")
+            fileWriter.WriteLine("[offset:" & Lrcoff & "]")
 
             For i = 0 To EDLINE
                 fileWriter.WriteLine("[" & TimeLine(i) & "]" & LrcChar(i))
@@ -191,9 +203,12 @@ Module ModOuter
             End If
 
             fileWriter.Close()
+            Return True
         Catch ex As Exception
+            MainForm.LabelNotice.Text = "存储失败" & vbNewLine & ex.Message
+            Return False
         End Try
-    End Sub
+    End Function
 
 
 End Module

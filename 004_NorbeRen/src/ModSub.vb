@@ -16,6 +16,7 @@ Module ModSub
                     ' ReadLine returns Nothing at end of file, which equals "" here, so end of
                     ' file or a second blank line stops reading.
                     If LineStr = "" Then
+                        reader.Close()
                         Exit Sub
                     End If
                     TipStr = ""
