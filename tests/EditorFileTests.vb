@@ -38,6 +38,7 @@ Public Class EditorFileTests
                 Assert.Equal("[LrcFileName]=" & first, File.ReadAllText(Path.Combine(Started.Folder, "LrcEditor.INI")).Trim)
                 Choose(Editor.OpenLrc, second)
                 Click(Editor.BarOpen)
+                Assert.Equal("", Editor.TextTi.Text)
                 Assert.Equal(second, Editor.nMenuLate1.Properties.Text)
                 Assert.Equal(first, Editor.nMenuLate2.Properties.Text)
                 Assert.True(Editor.MenuLatest.Properties.Visible)
@@ -45,6 +46,12 @@ Public Class EditorFileTests
                 Click(Editor.nMenuLate2)
                 Assert.Equal({"00:01.00|one", "00:02.00|two"}, Rows)
                 Assert.Equal(first, Editor.nMenuLate1.Properties.Text)
+                ' Edits kept unsaved through a cancelled open stay marked as changed.
+                IsChanged = True
+                Answer(DialogResult.No)
+                Click(Editor.MenuOpen)
+                Assert.True(IsChanged)
+                IsChanged = False
                 ' A new lyric whose first save is cancelled leaves the list as it was.
                 Click(Editor.sMenuNew)
                 Click(Editor.MenuSave)
@@ -136,9 +143,11 @@ Public Class EditorFileTests
                 RefreshLyric()
                 Assert.True(IsNew)
                 Assert.Equal("", LyricFile)
+                Messages.Clear()
                 Open("[00:01.00]one", "short", "[00:02.00]two")
                 Assert.Empty(Rows)
                 Assert.Contains("startIndex", Editor.NTextLog.Text)
+                Assert.StartsWith("读取过程中出现错误", Messages.Single)
             End Sub)
     End Sub
 End Class

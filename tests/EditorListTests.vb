@@ -69,6 +69,26 @@ Public Class EditorListTests
     End Sub
 
     <Fact>
+    Public Sub UndoGoesOnWhenTheRingOfEditsWrapsAround()
+        Run(Sub()
+                Open("[00:01.00]one", "[00:02.00]two")
+                ReDim DoSaving(uLrcEditor.My.Settings.MaxUndoTimes)
+                DoCount = 0
+                UndoTimes = 0
+                SelectRow(0)
+                For edit As Integer = 1 To uLrcEditor.My.Settings.MaxUndoTimes
+                    Editor.TextLyric.Text = "edit" & edit
+                    Editor.NButtonEdited.PerformClick()
+                Next
+                Assert.Equal(0, DoCount)
+                Click(Editor.BarUndo)
+                Click(Editor.BarUndo)
+                Assert.Equal({"00:01.00|edit" & (uLrcEditor.My.Settings.MaxUndoTimes - 2), "00:02.00|two"}, Rows)
+                ReDim DoSaving(uLrcEditor.My.Settings.MaxUndoTimes)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub LiveEditsAreUndoneStepByStepAndRowClicksAddNoUndo()
         Run(Sub()
                 Open("[00:01.00]one", "[00:02.00]two", "[00:03.00]three")
@@ -105,6 +125,12 @@ Public Class EditorListTests
                 Click(Editor.BarLocate)
                 Assert.Equal({"00:01.00|a", "00:02.00|b", "00:03.00|c", "00:05.00|d"}, Rows)
                 Assert.Contains("[00:02.00]b" & vbCrLf & "[00:03.00]c", Editor.SourcePanel.Text)
+                ' A next row that the source does not hold as such rebuilds the source.
+                Open("[00:02.00]b", "[00:03.00]c", "[00:01.00]a")
+                Editor.SourcePanel.Text = Editor.SourcePanel.Text.Replace("[00:02.00]b", "[00:02.00] b")
+                SelectRow(2)
+                Click(Editor.BarLocate)
+                Assert.Contains("[00:01.00]a" & vbCrLf & "[00:02.00]b", Editor.SourcePanel.Text)
                 Open("[00:03.00]c", "[00:01.00]a", "[00:03.00]c2", "[00:02.00]b")
                 Click(Editor.BarSorting)
                 Assert.Equal({"00:01.00|a", "00:02.00|b", "00:03.00|c", "00:03.00|c2"}, Rows)
@@ -155,6 +181,12 @@ Public Class EditorListTests
                 Assert.Equal({"00:01.00|r1", "00:02.00|r2"}, Rows)
                 Assert.Equal({"r1", "two"}, Items(Editor.NListReady))
                 Assert.Contains("[00:02.00]r2", Editor.SourcePanel.Text)
+                Editor.NListReady.SelectedIndex = -1
+                Click(Editor.BarAddFromReady)
+                Assert.Equal("00:02.00|r2", Rows.Last)
+                ' A double click with no ready line chosen copies nothing.
+                GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Editor.NListReady, {EventArgs.Empty})
+                Editor.NListReady.SelectedIndex = 1
                 Click(Editor.BarAddFromReady)
                 Assert.Equal("00:00.00|two", Rows.Last)
                 Click(Editor.BarCleanReady)

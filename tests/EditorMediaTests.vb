@@ -149,21 +149,24 @@ Public Class EditorMediaTests
     Public Sub MediaInfoReadsGuessesAndUsesTheTag()
         Dim media As String = Path.Combine(NewFolder(), "tagged.mp3")
         ID3RenamerTests.WriteMp3(media, "Song", "Singer", "Album", "2008")
-        Run(Sub()
-                Editor.TextMedia.Text = media
-                Editor.cMenuReadMediaInfo.PerformClick()
-                Dim info As FormMediaInfo = uLrcEditor.My.MyProject.Forms.FormMediaInfo
-                Assert.Equal({"Song", "Singer", "Album", "2008"}, {info.TextMusicName.Text, info.TextMusicArtist.Text, info.TextMusicAlbum.Text, info.TextMusicYear.Text})
-                info.TextMusicName.Text = ""
-                info.TextMusicArtist.Text = ""
-                info.NButtonGuess.PerformClick()
-                Assert.Equal({"Song", "Singer"}, {info.TextMusicName.Text, info.TextMusicArtist.Text})
-                info.NButtonUseTi.PerformClick()
-                Assert.Equal("Song", Editor.TextTi.Text)
-                info.Close()
-                Editor.cMenuCopyMedia.PerformClick()
-                Assert.Equal({media}, Clipboard.GetFileDropList.Cast(Of String))
-            End Sub)
+        ' The file is open in another player meanwhile.
+        Using player As New FileStream(media, FileMode.Open, FileAccess.Read, FileShare.Read)
+            Run(Sub()
+                    Editor.TextMedia.Text = media
+                    Editor.cMenuReadMediaInfo.PerformClick()
+                    Dim info As FormMediaInfo = uLrcEditor.My.MyProject.Forms.FormMediaInfo
+                    Assert.Equal({"Song", "Singer", "Album", "2008"}, {info.TextMusicName.Text, info.TextMusicArtist.Text, info.TextMusicAlbum.Text, info.TextMusicYear.Text})
+                    info.TextMusicName.Text = ""
+                    info.TextMusicArtist.Text = ""
+                    info.NButtonGuess.PerformClick()
+                    Assert.Equal({"Song", "Singer"}, {info.TextMusicName.Text, info.TextMusicArtist.Text})
+                    info.NButtonUseTi.PerformClick()
+                    Assert.Equal("Song", Editor.TextTi.Text)
+                    info.Close()
+                    Editor.cMenuCopyMedia.PerformClick()
+                    Assert.Equal({media}, Clipboard.GetFileDropList.Cast(Of String))
+                End Sub)
+        End Using
     End Sub
 
     <Fact>

@@ -83,5 +83,18 @@ Public Class EditorStartTests
                     WaitFor(Function() Editor.Visible)
                 Next
             End Sub)
+        ' A plug-in that cannot be started brings the editor back.
+        Dim plugin As String = Path.Combine(Started.Folder, "Plugin", "WebLrcLoader.exe")
+        File.Move(plugin, plugin & ".away")
+        File.WriteAllText(plugin, "not a program")
+        Try
+            Run(Sub()
+                    Click(Editor.iPluginWebLoader)
+                    WaitFor(Function() Editor.Visible)
+                End Sub)
+        Finally
+            File.Delete(plugin)
+            File.Move(plugin & ".away", plugin)
+        End Try
     End Sub
 End Class

@@ -28,6 +28,10 @@ Public Class EditorToolTests
                 search.NComboEnd.Text = "00:04.00"
                 search.NButtonInstead.PerformClick()
                 Assert.Equal({"00:01.00|Love one", "00:02.00|two", "00:03.00|like three", "00:04.00|four"}, Rows)
+                ' An empty search text replaces nothing and is no error.
+                search.NTextSearch.Text = ""
+                search.NButtonInstead.PerformClick()
+                Assert.DoesNotContain("替换时发生错误", Editor.NTextLog.Text)
                 Assert.Contains("[00:03.00]like three", Editor.SourcePanel.Text)
                 search.NComboStart.SelectedIndex = 0
                 search.NComboEnd.SelectedIndex = 1
@@ -109,6 +113,32 @@ Public Class EditorToolTests
                 Assert.Equal({"00:01.00|one", "00:02.00|two again"}, Rows)
             End Sub)
         person.Wait()
+        ' Without the text editor, and no system one to copy here, the editor says so and stays.
+        Dim textEditor As String = Path.Combine(Started.Folder, "Plugin", "Editor.exe")
+        File.Move(textEditor, textEditor & ".away")
+        Try
+            Run(Sub()
+                    Messages.Clear()
+                    Click(Editor.BarEdit)
+                    Assert.True(Editor.Visible)
+                    Assert.Single(Messages)
+                End Sub)
+        Finally
+            File.Move(textEditor & ".away", textEditor)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AProcessIsFoundAndEndedByItsFileName()
+        Dim updater As String = Path.Combine(NewFolder(), "Uleupdata")
+        File.Copy("/bin/sleep", updater)
+        Dim running As Process = Process.Start(New ProcessStartInfo("/bin/chmod", "+x " & updater) With {.UseShellExecute = False})
+        running.WaitForExit()
+        running = Process.Start(New ProcessStartInfo(updater, "30") With {.UseShellExecute = False})
+        Assert.True(CBool(SeekProcess("Uleupdata.exe")))
+        EndProcess("Uleupdata.exe")
+        Assert.True(running.WaitForExit(5000))
+        Assert.False(CBool(SeekProcess("Uleupdata.exe")))
     End Sub
 
     <Fact>

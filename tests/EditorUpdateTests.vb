@@ -69,7 +69,8 @@ Public Class EditorUpdateTests
 
     <Fact>
     Public Sub TheSameVersionIsUpToDateAndNoServerFails()
-        Dim server As KeyValuePair(Of Process, String) = StartServer("@=1.0.0.0" & vbLf)
+        ' The same version, written otherwise: numbers, not text, are compared.
+        Dim server As KeyValuePair(Of Process, String) = StartServer("@=1.0.00.0" & vbLf)
         Try
             Run(Sub()
                     Dim update As FormUpdata = CheckUpdate(server.Value)

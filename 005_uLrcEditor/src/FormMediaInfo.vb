@@ -42,7 +42,7 @@ Public Class FormMediaInfo
         Dim FileSizelong As Long
 
         Try
-            Fs = New IO.FileStream(TextMediaInfoPath.Text, IO.FileMode.Open)
+            Fs = New IO.FileStream(TextMediaInfoPath.Text, IO.FileMode.Open, IO.FileAccess.Read)
             FileSizelong = My.Computer.FileSystem.GetFileInfo(TextMediaInfoPath.Text).Length
             Dim TestBr As New IO.BinaryReader(Fs, System.Text.Encoding.Default)
 

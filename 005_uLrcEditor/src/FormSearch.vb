@@ -48,7 +48,8 @@ Public Class FormSearch
             Dim Result As String
             MainForm.ListLyric.BeginUpdate()
             For i = tStart To tEnd
-                If MainForm.ListLyric.Items(i).Text.IndexOf(NTextSearch.Text) >= 0 Then
+                ' An empty search text matches nothing, as Replace cannot take it.
+                If NTextSearch.Text <> "" AndAlso MainForm.ListLyric.Items(i).Text.IndexOf(NTextSearch.Text) >= 0 Then
                     Result = MainForm.ListLyric.Items(i).Text.Replace(NTextSearch.Text, NTextInstead.Text)                    '按文本查找同时替换文本
                     MainForm.ListLyric.Items(i).Text = Result                                                       '查找到则替换
                 End If
@@ -65,8 +66,9 @@ Public Class FormSearch
         Dim b As Boolean
         Dim tCurrent As Integer         '当前选中的歌词的索引号
 
+        ' With no row selected the search starts at the first row.
         If MainForm.ListTimeLine.SelectedIndex < 0 Then
-            tCurrent = 0
+            tCurrent = -1
         Else
             tCurrent = MainForm.ListTimeLine.SelectedIndex
         End If

@@ -23,6 +23,8 @@ Public Class FormUpdata
         Me.LabelvNow.Text += My.Application.Info.Version.Major.ToString & "." & My.Application.Info.Version.Minor.ToString & "." & _
 My.Application.Info.Version.Build.ToString & "." & My.Application.Info.Version.Revision.ToString
         Upder = New Threading.Thread(AddressOf DownAppUpdata)
+        ' A check still waiting when the program exits does not keep it running.
+        Upder.IsBackground = True
         Upder.Start()
         Me.TimerShowNew.Enabled = True
     End Sub
@@ -65,7 +67,8 @@ My.Application.Info.Version.Build.ToString & "." & My.Application.Info.Version.R
             Dim StrConntnt As String = ""
             Dim StrMatch As String = "@=" & My.Application.Info.Version.Major.ToString & "." & My.Application.Info.Version.Minor.ToString & "." & _
 My.Application.Info.Version.Build.ToString & "." & My.Application.Info.Version.Revision.ToString
-            If StrLine > StrMatch Then
+            ' Compared part by part as numbers, so 1.10 is newer than 1.9.
+            If New Version(StrLine.Substring(2)) > My.Application.Info.Version Then
                 Me.LabelDownloading.Invoke(MyDelegSub, LabelDownloading, "正在下载更新程序...")
                 Me.LabelTotal.Invoke(MyDelegSub, LabelTotal, "总体进度: 3/4")
 
@@ -77,6 +80,7 @@ My.Application.Info.Version.Build.ToString & "." & My.Application.Info.Version.R
                     StrLine = srReader.ReadLine
                     If StrLine = "" Then StrLine = srReader.ReadLine
                 End While
+                srReader.Close()
                 Me.LabelwNew.Invoke(MyDelegSub, LabelwNew, StrConntnt)
                 ProgressTotal.Invoke(ProgressDeleg, ProgressTotal, 50)
 
@@ -91,6 +95,7 @@ My.Application.Info.Version.Build.ToString & "." & My.Application.Info.Version.R
                 ButtonUpdata.Invoke(NButtonDel, ButtonUpdata, True)
                 ProgressTotal.Invoke(ProgressDeleg, ProgressTotal, 100)
             Else
+                srReader.Close()
                 Me.LabelDownloading.Invoke(MyDelegSub, LabelDownloading, "您的软件已经是最新版本,不需要升级")
                 Me.LabelTotal.Invoke(MyDelegSub, LabelTotal, "总体进度: 完成")
                 ProgressDownloader.Invoke(ProgressDeleg, ProgressDownloader, 100)

@@ -74,9 +74,10 @@ Partial Public Class MainForm
             If SaveLrc.ShowDialog = Windows.Forms.DialogResult.OK Then
                 LyricFile = SaveLrc.FileName
                 MsgBox(LrcSave(LyricFile), MsgBoxStyle.OkOnly, "Save")
+            Else
+                ' A cancelled dialog leaves the lyric new, so the next Save asks again.
+                Exit Sub
             End If
-            ' This is reached whether or not the save dialog was accepted, so any later Save takes
-            ' the else branch and writes to LyricFile without asking.
             IsNew = False
             RefreshLyric()
             Combination()
@@ -86,8 +87,7 @@ Partial Public Class MainForm
         Else
             MsgBox(LrcSave(LyricFile), MsgBoxStyle.OkOnly, "Save")
         End If
-        ' This runs on both branches, including after a cancelled dialog, so the INI always
-        ' receives the current LyricFile.
+        ' This runs on both branches, so the INI receives the current LyricFile.
         WriteLrcEditorINI(LyricFile)
     End Sub
 
@@ -217,20 +217,19 @@ Partial Public Class MainForm
             Dim int_file As Integer
             single_file = ""
             int_file = 0
-            ' A missing log folder makes GetFiles throw; the empty Catch then ends the handler
-            ' with no message and no count.
+            ' A missing log folder makes GetFiles throw, and the Catch says so.
             files = Directory.GetFiles(My.Application.Info.DirectoryPath & "\Log")
             For Each single_file In files
-                ' The extension is taken from the last dot of the full path and compared
-                ' case-sensitively, so only names ending exactly in ".ulog" are deleted and
-                ' counted.
-                If single_file.Substring(single_file.LastIndexOf(".")) = ".ulog" Then
+                ' The extension is compared case-sensitively, so only names ending exactly in
+                ' ".ulog" are deleted and counted; a name without one is passed over.
+                If Path.GetExtension(single_file) = ".ulog" Then
                     File.Delete(single_file)
                     int_file = int_file + 1
                 End If
             Next
             MsgBox("共清除了" & int_file.ToString & "个Log文件", MsgBoxStyle.OkOnly, "Delete Log File")
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly, "Delete Log File")
         End Try
     End Sub
 

@@ -112,7 +112,12 @@ Partial Public Class MainForm
         If IsNew = True Then
             SaveLrc.InitialDirectory = My.Application.Info.DirectoryPath & "\TimingLyric"
             If SaveLrc.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                ' Later saves go to the file named here.
+                LyricFile = SaveLrc.FileName
                 MsgBox(LrcSave(SaveLrc.FileName), MsgBoxStyle.OkOnly, "Save")
+            Else
+                ' A cancelled dialog leaves the lyric new, so the next Save asks again.
+                Exit Sub
             End If
             IsNew = False
             RefreshLyric()
@@ -346,7 +351,9 @@ Partial Public Class MainForm
                 Me.Visible = True
             End If
         Catch ex As Exception
-
+            ' The editor could not be copied or run: the form comes back and says why.
+            Me.Visible = True
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly, "Editor")
         End Try
     End Sub
 
@@ -423,6 +430,8 @@ Partial Public Class MainForm
     Private Sub BarAddFromReady_Click(ByVal sender As Object, ByVal e As Nevron.UI.WinForm.Controls.CommandEventArgs) Handles BarAddFromReady.Click
         IsChanged = True
         Try
+            ' Without a ready line chosen no time is added, so the lists stay paired.
+            If NListReady.SelectedIndex < 0 Then Exit Sub
             If MediaPlayer.playState = WMPLib.WMPPlayState.wmppsPlaying Or MediaPlayer.playState = WMPLib.WMPPlayState.wmppsPaused Then
                 ' When the player is neither playing nor paused, the line is added with time zero.
                 ' The time item is added before the ready item is read.

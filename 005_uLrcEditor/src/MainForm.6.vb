@@ -8,7 +8,7 @@ Partial Public Class MainForm
     Private Sub ListTimeLine_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ListTimeLine.KeyDown
         Try
             If e.Control = True And e.KeyCode = Keys.C Then
-                If ListTimeLine.SelectedIndex > 0 Then
+                If ListTimeLine.SelectedIndex >= 0 Then
                     My.Computer.Clipboard.SetText(ListTimeLine.Items(ListTimeLine.SelectedIndex).Text)
                 End If
             ElseIf e.Control = True And e.KeyCode = Keys.B Then
@@ -69,7 +69,7 @@ Partial Public Class MainForm
     Private Sub ListLyric_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ListLyric.KeyDown
         Try
             If e.Control = True And e.KeyCode = Keys.C Then
-                If ListLyric.SelectedIndex > 0 Then
+                If ListLyric.SelectedIndex >= 0 Then
                     My.Computer.Clipboard.SetText(ListLyric.Items(ListLyric.SelectedIndex).Text)
                 End If
             ElseIf e.Control = True And e.KeyCode = Keys.B Then
@@ -140,6 +140,7 @@ Partial Public Class MainForm
             TextLyric.Text = ListLyric.Items(ListLyric.SelectedIndex).Text
             UserChange = False
         Catch ex As Exception
+            UserChange = False
             OLog(ex.Message)
         End Try
     End Sub
@@ -346,7 +347,7 @@ Partial Public Class MainForm
 
     '双击复制到编辑框
     Private Sub NListReady_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles NListReady.DoubleClick
-        My.Computer.Clipboard.SetText(NListReady.Items(NListReady.SelectedIndex).Text)
+        If NListReady.SelectedIndex >= 0 Then My.Computer.Clipboard.SetText(NListReady.Items(NListReady.SelectedIndex).Text)
     End Sub
 
     '窗体可以见了
@@ -377,7 +378,7 @@ Partial Public Class MainForm
 
     Private Sub cMenuCopyTime_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cMenuCopyTime.Click
         Try
-            If ListTimeLine.SelectedIndex > 0 Then
+            If ListTimeLine.SelectedIndex >= 0 Then
                 My.Computer.Clipboard.SetText(ListTimeLine.Items(ListTimeLine.SelectedIndex).Text)
             End If
         Catch ex As Exception
@@ -387,7 +388,7 @@ Partial Public Class MainForm
 
     Private Sub cMenuCopyLrc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cMenuCopyLrc.Click
         Try
-            If ListLyric.SelectedIndex > 0 Then
+            If ListLyric.SelectedIndex >= 0 Then
                 My.Computer.Clipboard.SetText(ListLyric.Items(ListLyric.SelectedIndex).Text)
             End If
         Catch ex As Exception
@@ -397,7 +398,7 @@ Partial Public Class MainForm
 
     Private Sub cMenuCopyTAL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cMenuCopyTAL.Click
         Try
-            If ListTimeLine.SelectedIndex > 0 Then
+            If ListTimeLine.SelectedIndex >= 0 Then
                 My.Computer.Clipboard.SetText("[" & ListTimeLine.Items(ListTimeLine.SelectedIndex).Text & "]" & ListLyric.Items(ListLyric.SelectedIndex).Text)
             End If
         Catch ex As Exception
@@ -409,7 +410,7 @@ Partial Public Class MainForm
     Private Sub NListReady_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles NListReady.KeyDown
         Try
             If e.Control = True And e.KeyCode = Keys.C Then
-                If NListReady.SelectedIndex > 0 Then
+                If NListReady.SelectedIndex >= 0 Then
                     My.Computer.Clipboard.SetText(NListReady.Items(NListReady.SelectedIndex).Text)
                 End If
             ElseIf e.Control = True And e.KeyCode = Keys.V Then

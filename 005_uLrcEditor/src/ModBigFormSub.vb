@@ -40,7 +40,9 @@ Module ModBigFormSub
                 ' AList + 1 is the row that sat at AList before the insert, so the new text goes
                 ' just before that row's source line.
                 Dim SplitIns As Integer = MainForm.SourcePanel.Text.IndexOf("[" & MainForm.ListTimeLine.Items(AList + 1).Text & "]" & MainForm.ListLyric.Items(AList + 1).Text)
-                MainForm.SourcePanel.Text = MainForm.SourcePanel.Text.Insert(SplitIns, InString)
+                ' A row not found as such in the source, as one of a line with several time tags,
+                ' has the source rebuilt from the lists instead.
+                If SplitIns < 0 Then Combination() Else MainForm.SourcePanel.Text = MainForm.SourcePanel.Text.Insert(SplitIns, InString)
             Else
                 MainForm.ListTimeLine.Items.Add(LrcString)
                 MainForm.ListLyric.Items.Add(LyricString)

@@ -34,8 +34,12 @@ Module ModPlugin
         If WaitFileName = "" Then Exit Sub
         ElseProcess = New Process
         ElseProcess.StartInfo.FileName = WaitFileName
-        ElseProcess.Start()
-        ElseProcess.WaitForExit()
+        ' A plug-in that cannot be started brings the main form back at once, as its end does.
+        Try
+            ElseProcess.Start()
+            ElseProcess.WaitForExit()
+        Catch ex As Exception
+        End Try
         ShowForm = True
     End Sub
 End Module

@@ -74,7 +74,7 @@ Module ModSmallUse
             Dim i As Integer
             Dim CheckOK As Boolean = True
             Dim Status As Integer = 1
-            Dim StartIndex As Integer = Value.IndexOf("[")
+            Dim StartIndex As Integer = Math.Max(0, Value.IndexOf("["))
             Dim LeftIndex As Integer = 0
             For i = StartIndex To MyArr.Length - 1
                 If MyArr(i) = "[" Then

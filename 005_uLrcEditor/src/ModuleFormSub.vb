@@ -127,20 +127,20 @@ Module ModuleFormSub
             ' ReadLine returns Nothing at end of file, and VB treats Nothing = "" as True, so the
             ' loop ends there as well as at a blank line.
             Do While Not ReadString = ""
-                ' A tag such as "[ti:" has its name at index 1, so > 0 matches it. "[MediaFile]="
-                ' can start a line, so it uses >= 0.
-                If ReadString.IndexOf("ti:") > 0 Then
-                ElseIf ReadString.IndexOf("ar:") > 0 Then
-                ElseIf ReadString.IndexOf("al:") > 0 Then
-                ElseIf ReadString.IndexOf("by:") > 0 Then
-                ElseIf ReadString.IndexOf("offset:") > 0 Then
+                ' A tag such as "[ti:" starts its line, so a lyric containing "ti:" is no tag.
+                ' "[MediaFile]=" can start a line, so it uses >= 0.
+                If ReadString.IndexOf("[ti:") = 0 Then
+                ElseIf ReadString.IndexOf("[ar:") = 0 Then
+                ElseIf ReadString.IndexOf("[al:") = 0 Then
+                ElseIf ReadString.IndexOf("[by:") = 0 Then
+                ElseIf ReadString.IndexOf("[offset:") = 0 Then
                 ElseIf ReadString.IndexOf("[MediaFile]=") >= 0 Then
                 Else
                     ' A template keeps only its timestamps, and each lyric text is set to a blank.
                     LrcChar(iCount) = " "
                     ' Every line that is not a tag must be at least 10 characters long, or
-                    ' Substring throws and the empty Catch ends loading with both lists already
-                    ' cleared. "[01:23.45]" becomes "01:23.45".
+                    ' Substring throws and the Catch ends loading with a message, both lists
+                    ' already cleared. "[01:23.45]" becomes "01:23.45".
                     LrcTimeLine(iCount) = ReadString.Substring(0, 10) '读取到时间字符串
                     LrcTimeLine(iCount) = LrcTimeLine(iCount).Replace("[", "") ''去掉[]
                     LrcTimeLine(iCount) = LrcTimeLine(iCount).Replace("]", "")
@@ -171,6 +171,7 @@ Module ModuleFormSub
             ' A freshly loaded template is not treated as an unsaved change.
             IsChanged = False
         Catch ex As Exception
+            MsgBox("读取过程中出现错误" & vbNewLine & ex.Message)
         End Try
     End Sub
     '打开Lrc文件
@@ -189,8 +190,10 @@ Module ModuleFormSub
                 SaveLateFile(LyricFile) '专门处理最近文件过程
                 OLog("打开文件" & LyricFile)
             End If
+        Else
+            ' A cancelled dialog changes nothing, so unsaved edits stay marked as changed.
+            Exit Sub
         End If
-        ' This runs even when the dialog is cancelled, recording whatever LyricFile already holds.
         WriteLrcEditorINI(LyricFile) '记录上一次修改的文件
         Combination() '源代码写入到源文件面板
         IsChanged = False
@@ -205,6 +208,9 @@ Module ModuleFormSub
                     Dim Writer As New System.IO.StreamWriter(LyricFile, False, UseCode)
                     Writer.Write(MainForm.SourcePanel.Text)
                     Writer.Close()
+                Else
+                    ' A cancelled dialog leaves the lyric new and unsaved.
+                    Exit Sub
                 End If
                 IsNew = False
                 OLog("源文件已被保存,即将刷新列表以反映源文件的改动")

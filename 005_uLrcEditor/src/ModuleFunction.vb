@@ -36,6 +36,13 @@ Module ModuleFunction
             Else
                 MainForm.ListTimeLine.Items.Clear()
                 MainForm.ListLyric.Items.Clear()
+                ' A file without some tags or the media line keeps none of an earlier file's.
+                Lrcti = Nothing
+                Lrcar = Nothing
+                Lrcal = Nothing
+                Lrcby = Nothing
+                Lrcoff = "500"
+                CurrentMedia = ""
                 Dim ReadLycFile As New StreamReader(LyricFile, UseCode)
                 Dim Clip As String
                 Clip = ReadLycFile.ReadLine()
@@ -46,21 +53,20 @@ Module ModuleFunction
                 ' loop ends at end of file. Together with the two retries below, up to two blank
                 ' lines in a row are skipped, and a third stops reading.
                 Do While Not Clip = ""
-                    ' A tag test matches anywhere after the first character, so "[ti:" gives 1.
-                    ' The order of these tests decides which tag a line is taken as.
-                    If Clip.IndexOf("ti:") > 0 Then
+                    ' A tag starts its line, so a lyric that contains "ti:" stays a lyric.
+                    If Clip.IndexOf("[ti:") = 0 Then
                         Lrcti = Clip.Replace("[ti:", "")
                         Lrcti = Lrcti.Replace("]", "")
-                    ElseIf Clip.IndexOf("ar:") > 0 Then
+                    ElseIf Clip.IndexOf("[ar:") = 0 Then
                         Lrcar = Clip.Replace("[ar:", "")
                         Lrcar = Lrcar.Replace("]", "")
-                    ElseIf Clip.IndexOf("al:") > 0 Then
+                    ElseIf Clip.IndexOf("[al:") = 0 Then
                         Lrcal = Clip.Replace("[al:", "")
                         Lrcal = Lrcal.Replace("]", "")
-                    ElseIf Clip.IndexOf("by:") > 0 Then
+                    ElseIf Clip.IndexOf("[by:") = 0 Then
                         Lrcby = Clip.Replace("[by:", "")
                         Lrcby = Lrcby.Replace("]", "")
-                    ElseIf Clip.IndexOf("offset:") > 0 Then
+                    ElseIf Clip.IndexOf("[offset:") = 0 Then
                         Lrcoff = Clip.Replace("[offset:", "")
                         Lrcoff = Lrcoff.Replace("]", "")
                     ElseIf Clip.IndexOf("[MediaFile]=") >= 0 Then
@@ -96,6 +102,7 @@ Module ModuleFunction
                 Combination()
             End If
         Catch ex As Exception
+            MsgBox("读取过程中出现错误" & vbNewLine & ex.Message)
             Logger(ex.Message)
         End Try
     End Sub
@@ -104,7 +111,7 @@ Module ModuleFunction
         Try
             For StartRefresh = StartPosition To TotalLine - 1
                 If LrcTimeLine(StartRefresh) = Nothing Then
-                    StartRefresh += 1
+                    ' An empty slot is passed over; the For moves on by itself.
                 Else
                     MainForm.ListTimeLine.Items.Add(LrcTimeLine(StartRefresh))
                     MainForm.ListLyric.Items.Add(LrcChar(StartRefresh))
@@ -175,8 +182,8 @@ Module ModuleFunction
             If MainForm.TextBy.Text = "" Then MainForm.TextBy.Text = "VelleVik LrcEditor"
             If MainForm.TextAr.Text = "" Then MainForm.TextAr.Text = "Dalvivik"
 
-            ' The check is case-sensitive, so "song.LRC" is saved as "song.LRC.lrc".
-            If AsName.LastIndexOf(".") < 0 OrElse Not AsName.Substring(AsName.LastIndexOf(".")) = ".lrc" Then
+            ' The check ignores case, so "song.LRC" is saved over itself.
+            If AsName.LastIndexOf(".") < 0 OrElse Not AsName.Substring(AsName.LastIndexOf(".")).ToLower = ".lrc" Then
                 AsName &= ".lrc"
             End If
 
@@ -186,8 +193,8 @@ Module ModuleFunction
             SaveFile.WriteLine("[ar:" & MainForm.TextAr.Text & "]")
             SaveFile.WriteLine("[al:" & MainForm.TextAl.Text & "]")
             SaveFile.WriteLine("[by:" & MainForm.TextBy.Text & "]")
-            ' The offset is always written as 500, whatever offset was loaded.
-            SaveFile.WriteLine("[offset:500]")
+            ' The offset loaded with the file, 500 when it had none.
+            SaveFile.WriteLine("[offset:" & Lrcoff & "]")
             i = 0
             Dim j As Integer
             For j = 0 To MainForm.ListTimeLine.Items.Count - 1
@@ -218,7 +225,7 @@ Module ModuleFunction
         Total &= ("[ar:" & MainForm.TextAr.Text & "]" & vbNewLine)
         Total &= ("[al:" & MainForm.TextAl.Text & "]" & vbNewLine)
         Total &= ("[by:" & MainForm.TextBy.Text & "]" & vbNewLine)
-        Total &= ("[offset:500]" & vbNewLine)
+        Total &= ("[offset:" & Lrcoff & "]" & vbNewLine)
         Dim i As Integer
         For i = 0 To MainForm.ListTimeLine.Items.Count - 1
             Total &= ("[" & MainForm.ListTimeLine.Items(i).Text & "]" & MainForm.ListLyric.Items(i).Text & vbNewLine)
@@ -311,13 +318,16 @@ Module ModuleFunction
     End Sub
     Public Sub Undo()
         Try
-            ' Restores entry DoCount - UndoTimes - 1, newest first. For example, with DoCount 3,
-            ' the calls restore entries 2, 1 and 0, then stop.
-            If DoCount <= UndoTimes Then Exit Sub
-            MainForm.ListLyric.SelectedIndex = DoSaving(DoCount - UndoTimes - 1).LrcCount
-            MainForm.ListTimeLine.SelectedIndex = DoSaving(DoCount - UndoTimes - 1).TimeCount
-            MainForm.ListLyric.Items(MainForm.ListLyric.SelectedIndex).Text = DoSaving(DoCount - UndoTimes - 1).sLrc
-            MainForm.ListTimeLine.Items(MainForm.ListTimeLine.SelectedIndex).Text = DoSaving(DoCount - UndoTimes - 1).sTimeLine
+            ' Restores the entry UndoTimes + 1 places before DoCount around the ring, newest first.
+            ' For example, with DoCount 3, the calls restore entries 2, 1 and 0, then stop at an
+            ' entry never saved or after a whole round; with DoCount wrapped to 0, entry
+            ' MaxUndoTimes - 1 comes first.
+            Dim Entry As Integer = (DoCount - UndoTimes - 1 + My.Settings.MaxUndoTimes) Mod My.Settings.MaxUndoTimes
+            If UndoTimes >= My.Settings.MaxUndoTimes OrElse DoSaving(Entry).sLrc Is Nothing Then Exit Sub
+            MainForm.ListLyric.SelectedIndex = DoSaving(Entry).LrcCount
+            MainForm.ListTimeLine.SelectedIndex = DoSaving(Entry).TimeCount
+            MainForm.ListLyric.Items(MainForm.ListLyric.SelectedIndex).Text = DoSaving(Entry).sLrc
+            MainForm.ListTimeLine.Items(MainForm.ListTimeLine.SelectedIndex).Text = DoSaving(Entry).sTimeLine
             UndoTimes += 1
         Catch ex As Exception
             OLog("There is an error using undo" & vbNewLine & "DoCount=" & DoCount.ToString & vbNewLine & "UndoTimes=" & UndoTimes.ToString & ex.Message & vbNewLine)

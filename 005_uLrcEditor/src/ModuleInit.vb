@@ -17,8 +17,9 @@ Module ModuleInit
             ' Nor "/", which dates such as 12/15/2026 contain.
             sName = sName.Replace("/", "-")
 
-            If Not Directory.Exists("Log") Then
-                Directory.CreateDirectory("Log")   '没有Log目录就创建
+            ' The folder LogFile names, under the program's folder.
+            If Not Directory.Exists(LogFile) Then
+                Directory.CreateDirectory(LogFile)   '没有Log目录就创建
             End If
             LogFile = LogFile + sName + ".ulog" '记录一个log文件
             OLog("创建Log文件完毕")
@@ -197,7 +198,8 @@ Module ModuleInit
             ISProcess = ISProcessList(i)
             ' A process that ended since the list was taken has no name to read; it is passed over.
             Try
-                If ISProcess.ProcessName = "Uleupdata.exe" Then
+                ' ProcessName carries no extension, so the name asked for is compared without it.
+                If ISProcess.ProcessName.ToLower() = Path.GetFileNameWithoutExtension(sProcessName).ToLower() Then
                     Return True
                 End If
             Catch ex As InvalidOperationException
@@ -214,7 +216,7 @@ Module ModuleInit
         For i = 0 To ISProcessList.Length - 1
             ISProcess = ISProcessList(i)
             Try
-                If ISProcess.ProcessName = "Uleupdata.exe" Then
+                If ISProcess.ProcessName.ToLower() = Path.GetFileNameWithoutExtension(eProcess).ToLower() Then
                     ISProcess.Kill()
                     Exit Sub
                 End If
