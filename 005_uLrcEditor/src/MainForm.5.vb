@@ -112,8 +112,6 @@ Partial Public Class MainForm
         If IsNew = True Then
             SaveLrc.InitialDirectory = My.Application.Info.DirectoryPath & "\TimingLyric"
             If SaveLrc.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                ' Later saves go to the file named here.
-                LyricFile = SaveLrc.FileName
                 MsgBox(LrcSave(SaveLrc.FileName), MsgBoxStyle.OkOnly, "Save")
             Else
                 ' A cancelled dialog leaves the lyric new, so the next Save asks again.
