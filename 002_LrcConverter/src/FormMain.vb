@@ -121,7 +121,7 @@ Public Class FormMain
             For n As Integer = 0 To LrcChar.Length - 1
                 LrcChar(n) = "<@!-!@>"
             Next
-            ' Nor does a file without a tag take the previous file's.
+            ' The tags are emptied too, so a file without one does not take the previous file's.
             Lrcti = Nothing
             Lrcar = Nothing
             Lrcal = Nothing
