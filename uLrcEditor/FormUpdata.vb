@@ -34,7 +34,7 @@ My.Application.Info.Version.Build.ToString & "." & My.Application.Info.Version.R
     Private Sub ButtonBackground_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonBackground.Click
         MainForm.MenuNShowUpdata.Visible = True
         Me.Visible = False
-        ShowBallon("更新程序正在后台运行", "Background Updata", 3000, 1)
+        ShowBallon("更新程序正在后台运行", "Background Updata", 3000, ToolTipIcon.Info)
     End Sub
 #End Region
 

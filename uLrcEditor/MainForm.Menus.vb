@@ -153,35 +153,35 @@ Partial Public Class MainForm
         ' program does not exit normally.
         My.Settings.SkinName = "Vista"
         My.Settings.Save()
-        ShowBallon("更改风格为Vista,程序已保存设置", "Style Vista", 3000, 1)
+        ShowBallon("更改风格为Vista,程序已保存设置", "Style Vista", 3000, ToolTipIcon.Info)
     End Sub
 
     Private Sub MenuSkinMacOS_Click(ByVal sender As Object, ByVal e As CommandEventArgs) Handles MenuSkinMacOS.Click
         LoadSkin("MacOS")
         My.Settings.SkinName = "MacOS"
         My.Settings.Save()
-        ShowBallon("更改风格为MacOS,程序已保存设置", "Style MacOS", 3000, 1)
+        ShowBallon("更改风格为MacOS,程序已保存设置", "Style MacOS", 3000, ToolTipIcon.Info)
     End Sub
 
     Private Sub MenuSkinOfficeBlack_Click(ByVal sender As Object, ByVal e As CommandEventArgs) Handles MenuSkinOfficeBlack.Click
         LoadSkin("Office2007Black")
         My.Settings.SkinName = "Office2007Black"
         My.Settings.Save()
-        ShowBallon("更改风格为OfficeBlack,程序已保存设置", "Style OfficeBlack", 3000, 1)
+        ShowBallon("更改风格为OfficeBlack,程序已保存设置", "Style OfficeBlack", 3000, ToolTipIcon.Info)
     End Sub
 
     Private Sub MenuSkinOfficeBlue_Click(ByVal sender As Object, ByVal e As CommandEventArgs) Handles MenuSkinOfficeBlue.Click
         LoadSkin("Office2007Blue")
         My.Settings.SkinName = "Office2007Blue"
         My.Settings.Save()
-        ShowBallon("更改风格为OfficeBlue,程序已保存设置", "Style OfficeBlue", 3000, 1)
+        ShowBallon("更改风格为OfficeBlue,程序已保存设置", "Style OfficeBlue", 3000, ToolTipIcon.Info)
     End Sub
 
     Private Sub MenuSkinOrange_Click(ByVal sender As Object, ByVal e As CommandEventArgs) Handles MenuSkinOrange.Click
         LoadSkin("Orange")
         My.Settings.SkinName = "Orange"
         My.Settings.Save()
-        ShowBallon("更改风格为Orange,程序已保存设置", "Style Orange", 3000, 1)
+        ShowBallon("更改风格为Orange,程序已保存设置", "Style Orange", 3000, ToolTipIcon.Info)
     End Sub
 
     Private Sub MenuRecy_Click(ByVal sender As Object, ByVal e As CommandEventArgs) Handles MenuRecy.Click

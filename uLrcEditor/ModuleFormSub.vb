@@ -365,7 +365,7 @@ Module ModuleFormSub
                 MainForm.NDockingList.Hide()
                 ShowForm = False
                 MainForm.TimerFormSeeker.Enabled = True
-                ShowBallon("已启动" & PluginName & ",主程序将转入后台运行", PluginName & " Launched", 3000, 1)
+                ShowBallon("已启动" & PluginName & ",主程序将转入后台运行", PluginName & " Launched", 3000, ToolTipIcon.Info)
             Else
                 MsgBox("找不到" & PluginName, MsgBoxStyle.OkOnly, "File Not Exsit")
                 OLog("Lost " & PluginName)

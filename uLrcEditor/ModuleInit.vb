@@ -48,7 +48,7 @@ Module ModuleInit
                 MainForm.Text = MainForm.Text + " Developer"
                 MainForm.MediaPlayer.Visible = True
             Else
-                MainForm.NDockingMediaDep.PrefferedState = CType(8, Nevron.UI.WinForm.Docking.DockState)
+                MainForm.NDockingMediaDep.PrefferedState = Nevron.UI.WinForm.Docking.DockState.Hidden
             End If
             OLog("开始读外部取配置文件")
             ReadLrcFileName()   '读歌词文件名
