@@ -194,7 +194,7 @@ Public Class FormMain
 
     End Sub
 
-    Private Sub ButtonStartMon_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMonFile.Click
+    Private Sub ButtonMonFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMonFile.Click
         LogText = ""
         ' No real path equals this entry, so IsTheSame reports a change.
         ReDim ClipCache(1)
@@ -282,9 +282,9 @@ Public Class FormMain
 
     Private Sub TextTargetPath_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles TextTargetPath.DragDrop
         ' Only the first dropped path is used; a dropped folder becomes the target path.
-        Dim tmpTmpStr As String = CType(e.Data.GetData(DataFormats.FileDrop), Array).GetValue(0).ToString()
-        If System.IO.Directory.Exists(tmpTmpStr) Then
-            TextTargetPath.Text = tmpTmpStr
+        Dim DroppedPath As String = CType(e.Data.GetData(DataFormats.FileDrop), Array).GetValue(0).ToString()
+        If System.IO.Directory.Exists(DroppedPath) Then
+            TextTargetPath.Text = DroppedPath
         End If
     End Sub
 

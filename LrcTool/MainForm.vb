@@ -9,9 +9,9 @@ Public Class MainForm
     Private Sub TextLrcFile_DragDrop(sender As System.Object, e As System.Windows.Forms.DragEventArgs) Handles TextLrcFile.DragDrop
         ' Only the first dropped path is used and the rest are ignored. The extension is
         ' lowercased so ".LRC" also matches; any other file leaves the box unchanged.
-        Dim tmpTmpStr As String = CType(e.Data.GetData(DataFormats.FileDrop), Array).GetValue(0).ToString()
-        If My.Computer.FileSystem.GetFileInfo(tmpTmpStr).Extension.ToLower = ".lrc" Then
-            Me.TextLrcFile.Text = tmpTmpStr
+        Dim DroppedPath As String = CType(e.Data.GetData(DataFormats.FileDrop), Array).GetValue(0).ToString()
+        If My.Computer.FileSystem.GetFileInfo(DroppedPath).Extension.ToLower = ".lrc" Then
+            Me.TextLrcFile.Text = DroppedPath
         End If
     End Sub
 
