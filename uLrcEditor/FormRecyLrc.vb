@@ -3,7 +3,7 @@
 ''' </summary>
 Public Class FormRecyLrc
 
-    Private Sub FormDeletedLrc_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormRecyLrc_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Shows the lines that DeleteItem kept in the recovery panel, numbered from 1.
         For i As Integer = 0 To MainForm.NListRecovery.Items.Count - 1
             ListRecyID.Items.Add((i + 1).ToString)

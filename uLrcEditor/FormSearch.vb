@@ -63,7 +63,7 @@ Public Class FormSearch
 
     '搜索按钮
     Private Sub NButtonSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NButtonSearch.Click
-        Dim b As Boolean
+        Dim Found As Boolean
         Dim tCurrent As Integer         '当前选中的歌词的索引号
 
         ' With no row selected the search starts at the first row.
@@ -73,7 +73,7 @@ Public Class FormSearch
             tCurrent = MainForm.ListTimeLine.SelectedIndex
         End If
 
-        b = False
+        Found = False
         Dim temp As String
         Dim tSearch As String
 
@@ -92,12 +92,12 @@ Public Class FormSearch
 
             If temp.IndexOf(tSearch) >= 0 Then
                 MainForm.ListTimeLine.SelectedIndex = i
-                b = True
+                Found = True
                 Exit For
             End If
         Next
 
-        If b = False Then
+        If Found = False Then
             MsgBox("已搜索完所有项！", , "End")
         End If
     End Sub

@@ -64,7 +64,7 @@ My.Application.Info.Version.Build.ToString & "." & My.Application.Info.Version.R
             System.IO.File.Move(My.Application.Info.DirectoryPath & "\IsNew.tmp", My.Application.Info.DirectoryPath & "\What is new.txt")
             Dim srReader As New System.IO.StreamReader(My.Application.Info.DirectoryPath & "\What is new.txt", System.Text.Encoding.Default)
             Dim StrLine As String = srReader.ReadLine
-            Dim StrConntnt As String = ""
+            Dim StrContent As String = ""
             Dim StrMatch As String = "@=" & My.Application.Info.Version.Major.ToString & "." & My.Application.Info.Version.Minor.ToString & "." & _
 My.Application.Info.Version.Build.ToString & "." & My.Application.Info.Version.Revision.ToString
             ' Compared part by part as numbers, so 1.10 is newer than 1.9.
@@ -73,15 +73,15 @@ My.Application.Info.Version.Build.ToString & "." & My.Application.Info.Version.R
                 Me.LabelTotal.Invoke(MyDelegSub, LabelTotal, "总体进度: 3/4")
 
                 Launchloader = True
-                StrConntnt = StrLine & vbNewLine
+                StrContent = StrLine & vbNewLine
                 StrLine = srReader.ReadLine
                 While StrLine <> StrMatch And StrLine <> ""
-                    StrConntnt += StrLine & vbNewLine
+                    StrContent += StrLine & vbNewLine
                     StrLine = srReader.ReadLine
                     If StrLine = "" Then StrLine = srReader.ReadLine
                 End While
                 srReader.Close()
-                Me.LabelwNew.Invoke(MyDelegSub, LabelwNew, StrConntnt)
+                Me.LabelwNew.Invoke(MyDelegSub, LabelwNew, StrContent)
                 ProgressTotal.Invoke(ProgressDeleg, ProgressTotal, 50)
 
                 While Not DownLoadComplete
@@ -155,8 +155,8 @@ My.Application.Info.Version.Build.ToString & "." & My.Application.Info.Version.R
 #Region "Countdown"
     Private Sub TimerShowNew_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerShowNew.Tick
         If Launchloader Then
-            Dim WeatherURI As New Uri(My.Settings.upAppURI)
-            wDownloader.DownloadFileAsync(WeatherURI, My.Application.Info.DirectoryPath & "\updata.tmp", "updata")
+            Dim UpdaterURI As New Uri(My.Settings.upAppURI)
+            wDownloader.DownloadFileAsync(UpdaterURI, My.Application.Info.DirectoryPath & "\updata.tmp", "updata")
             TimerShowNew.Enabled = False
         End If
     End Sub

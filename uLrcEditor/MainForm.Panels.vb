@@ -437,14 +437,14 @@ Partial Public Class MainForm
                 ' stamp. The checks require '[' at 0, ':' at 3, '.' at 6 and ']' at 9. For
                 ' example, "[01:23.45]Hello" gives time "01:23.45" and lyric "Hello".
                 If ListLyric.Items(ListLyric.SelectedIndex).Text.Length > 10 Then
-                    Dim tmp2 As String = ListLyric.Items(ListLyric.SelectedIndex).Text.Substring(0, 10)
-                    Dim tmpTime As String = ListLyric.Items(ListLyric.SelectedIndex).Text.Substring(10)
-                    If tmp2.IndexOf("[") = 0 And tmp2.LastIndexOf("]") = 9 And tmp2.IndexOf(":") = 3 And tmp2.LastIndexOf(".") = 6 Then
+                    Dim TimeStamp As String = ListLyric.Items(ListLyric.SelectedIndex).Text.Substring(0, 10)
+                    Dim LyricText As String = ListLyric.Items(ListLyric.SelectedIndex).Text.Substring(10)
+                    If TimeStamp.IndexOf("[") = 0 And TimeStamp.LastIndexOf("]") = 9 And TimeStamp.IndexOf(":") = 3 And TimeStamp.LastIndexOf(".") = 6 Then
                         ' The selected line loses its stamp, and a new pair is appended at the
                         ' end. One item is added to each list, so both lists stay the same length.
-                        ListLyric.Items(ListLyric.SelectedIndex).Text = tmpTime
-                        ListTimeLine.Items.Add(tmp2.Substring(1, 8))
-                        ListLyric.Items.Add(tmpTime)
+                        ListLyric.Items(ListLyric.SelectedIndex).Text = LyricText
+                        ListTimeLine.Items.Add(TimeStamp.Substring(1, 8))
+                        ListLyric.Items.Add(LyricText)
                     End If
                 End If
             End If
@@ -453,7 +453,7 @@ Partial Public Class MainForm
         End Try
     End Sub
     'SourcePanel拖放
-    Private Sub NTextSource_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles SourcePanel.DragDrop
+    Private Sub SourcePanel_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles SourcePanel.DragDrop
         Try
             ' Only the first dropped file is used. LyricFile must be set before RefreshLyric loads
             ' it, and IsChanged is cleared after the load so the fresh file is not marked as
@@ -481,7 +481,7 @@ Partial Public Class MainForm
         End Try
     End Sub
 
-    Private Sub NTextSource_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles SourcePanel.DragEnter
+    Private Sub SourcePanel_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles SourcePanel.DragEnter
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             ' Without an effect other than None, DragDrop is never raised. Data that is not a file
             ' list is refused here.

@@ -71,7 +71,7 @@ Partial Public Class MainForm
         LaunchPlugin("ID3Renamer.exe")
     End Sub
 
-    Private Sub iPlugWebLoader_Click(ByVal sender As Object, ByVal e As Nevron.UI.WinForm.Controls.CommandEventArgs) Handles iPluginWebLoader.Click
+    Private Sub iPluginWebLoader_Click(ByVal sender As Object, ByVal e As Nevron.UI.WinForm.Controls.CommandEventArgs) Handles iPluginWebLoader.Click
         LaunchPlugin("WebLrcLoader.exe")
     End Sub
 

@@ -237,10 +237,10 @@ Module ModuleFormSub
             ' This is a relative path, so it is resolved against the current directory. It is
             ' created on the first save.
             Dim LateString As String = ""
-            Dim WriteLateFile As System.IO.StreamReader = Nothing
+            Dim LateReader As System.IO.StreamReader = Nothing
             If System.IO.File.Exists("LateFile.uli") Then
-                WriteLateFile = New System.IO.StreamReader("LateFile.uli")
-                LateString = WriteLateFile.ReadLine()
+                LateReader = New System.IO.StreamReader("LateFile.uli")
+                LateString = LateReader.ReadLine()
             End If
             Dim i As Integer = 1
             ' The new path takes slot 0, and up to three older entries from LateFile.uli fill
@@ -251,9 +251,9 @@ Module ModuleFormSub
                     LatePath(i) = LateString
                     i = i + 1
                 End If
-                LateString = WriteLateFile.ReadLine()
+                LateString = LateReader.ReadLine()
             Loop
-            If WriteLateFile IsNot Nothing Then WriteLateFile.Close()
+            If LateReader IsNot Nothing Then LateReader.Close()
             Dim LateWriter As New System.IO.StreamWriter("LateFile.uli")
             MainForm.MenuLatest.Properties.Visible = True
             For j As Integer = 0 To i - 1

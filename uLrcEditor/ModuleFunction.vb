@@ -5,13 +5,13 @@ Module ModuleFunction
         Try
             Dim AppPath As String = ""
             Dim sr As New StreamReader("LrcEditor.INI")
-            Dim AppName As String
-            AppName = sr.ReadLine()
+            Dim IniLine As String
+            IniLine = sr.ReadLine()
             ' Only the first line of the INI is read. "[LrcFileName]=" is 14 characters, so the
             ' path follows it. An empty file makes ReadLine return Nothing, which throws and ends
             ' in "Error".
-            If Not AppName.IndexOf("[LrcFileName]=") < 0 Then
-                LyricFile = AppName.Substring(AppName.IndexOf("[LrcFileName]=") + 14)
+            If Not IniLine.IndexOf("[LrcFileName]=") < 0 Then
+                LyricFile = IniLine.Substring(IniLine.IndexOf("[LrcFileName]=") + 14)
             Else
                 LyricFile = "No Match Text"
             End If

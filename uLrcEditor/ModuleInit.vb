@@ -179,9 +179,9 @@ Module ModuleInit
         Try
             ' Opens the file with its associated program; any failure is ignored.
             If File.Exists(My.Application.Info.DirectoryPath + "\What is new.txt") Then
-                Dim ll As String = My.Application.Info.DirectoryPath + "\What is new.txt"
+                Dim NewsFile As String = My.Application.Info.DirectoryPath + "\What is new.txt"
                 Dim p As New Process()
-                p.StartInfo.FileName = ll
+                p.StartInfo.FileName = NewsFile
                 p.StartInfo.WindowStyle = ProcessWindowStyle.Normal
                 p.Start()
             End If
