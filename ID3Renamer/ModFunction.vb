@@ -64,11 +64,9 @@ Module ModFunction
     ''' <param name="Bytes">需要转换的BYTE数组</param>
     ''' <returns>转换结果字符串</returns>
     Public Function ByteToString(ByVal Bytes() As Byte) As String
-        Dim ReturnString As String
         ' Encoding.Default is the machine's ANSI code page, so non-ASCII tags decode per the
         ' system locale.
-        ReturnString = Encoding.Default.GetString(Bytes)
-        Return ReturnString
+        Return Encoding.Default.GetString(Bytes)
     End Function
 
     ''' <summary>

@@ -112,9 +112,9 @@ Module ModOuter
             If BGLINE > EDLINE Then Throw New IndexOutOfRangeException()
             ' The begin line is a zero-based index into the timed lines.
             For i = BGLINE To EDLINE
-                CurrTime = CInt(TimeToInt(TimeLine(i)) + msAJ)
+                CurrTime = TimeToInt(TimeLine(i)) + msAJ
                 If CurrTime < 0 Then CurrTime = 0
-                TimeLine(i) = CStr(TimeToString(CurrTime))
+                TimeLine(i) = TimeToString(CurrTime)
             Next
             Return True
         Catch ex As Exception

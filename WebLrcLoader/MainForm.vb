@@ -38,8 +38,7 @@ Public Class MainForm
         NTextContent.Text = html
       ElseIf NRadioText.Checked = True Then
         ' Matching is case-sensitive, so only lowercase tag names are stripped.
-        Dim result As String = System.Text.RegularExpressions.Regex.Replace(html, "(<[a-z]+[^>]*>)|(</[a-z\d]+>)", "")
-        NTextContent.Text = result
+        NTextContent.Text = System.Text.RegularExpressions.Regex.Replace(html, "(<[a-z]+[^>]*>)|(</[a-z\d]+>)", "")
       End If
       TimerLoader.Enabled = False
     Catch ex As Exception

@@ -322,10 +322,8 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub BarEdit_Click(ByVal sender As Object, ByVal e As Nevron.UI.WinForm.Controls.CommandEventArgs) Handles BarEdit.Click
-        Dim proc As New Process
         Dim strFilePath As String
         Dim EditorCommand As String = My.Application.Info.DirectoryPath & "\Plugin\Editor.exe """ & LyricFile & """"
-        proc.StartInfo.FileName = LyricFile
         Try
             ' Plugin\Editor.exe lies in the program's Plugin folder, as the other plug-ins do. When
             ' it is missing, notepad.exe from the folder above the system directory is copied

@@ -47,8 +47,7 @@ Module ModMedia
 
     Public Function ByteToString(ByVal Bytes() As Byte) As String
         ' Decodes with the system ANSI code page, the same encoding the reader uses.
-        Dim re As String = System.Text.Encoding.Default.GetString(Bytes)
-        Return re
+        Return System.Text.Encoding.Default.GetString(Bytes)
     End Function
 
 End Module

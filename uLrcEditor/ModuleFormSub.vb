@@ -304,13 +304,12 @@ Module ModuleFormSub
                 ' The row is rebuilt as "[time]lyric", the form it has in the source text, so the
                 ' same string serves for the recovery list and for removal.
                 Dim SourceString As String = "[" & MainForm.ListTimeLine.Items.Item(ListIndex).Text & "]" & MainForm.ListLyric.Items.Item(ListIndex).Text
-                Dim TargetString As String = ""
                 MainForm.NListRecovery.Items.Add(SourceString)
                 ' Each setting controls one list on its own.
                 If My.Settings.DelTime = True Then MainForm.ListTimeLine.Items.RemoveAt(ListIndex) '删除时间行
                 If My.Settings.DelLrc = True Then MainForm.ListLyric.Items.RemoveAt(ListIndex) '删除歌词行
                 ' Replace removes every identical occurrence of the line in the source text.
-                MainForm.SourcePanel.Text = MainForm.SourcePanel.Text.Replace(SourceString, TargetString) '源代码删除部分
+                MainForm.SourcePanel.Text = MainForm.SourcePanel.Text.Replace(SourceString, "") '源代码删除部分
                 ' Selection stays on the same index, or moves to the last row. An empty list gives
                 ' -1, which clears the selection.
                 If MainForm.ListTimeLine.Items.Count > ListIndex Then
@@ -342,7 +341,6 @@ Module ModuleFormSub
                 ' The new time goes in at the selected index, ahead of the selected row.
                 MainForm.ListTimeLine.Items.Insert(MainForm.ListTimeLine.SelectedIndex, MainForm.TextTimeLine.Text)
                 MainForm.ListLyric.Items.Insert(MainForm.ListLyric.SelectedIndex, MainForm.TextLyric.Text)
-                Dim SelectString As String = "[" & MainForm.TextTimeLine.Text & "]" & MainForm.TextLyric.Text & Environment.NewLine
             End If
         End If
         Combination()

@@ -3,7 +3,6 @@ Imports System.IO
 Module ModuleFunction
     Public Sub ReadLrcFileName()
         Try
-            Dim AppPath As String = ""
             Dim sr As New StreamReader("LrcEditor.INI")
             Dim IniLine As String
             IniLine = sr.ReadLine()
@@ -188,18 +187,15 @@ Module ModuleFunction
             End If
 
             Dim SaveFile As New StreamWriter(AsName)
-            Dim i As Integer
             SaveFile.WriteLine("[ti:" & MainForm.TextTi.Text & "]")
             SaveFile.WriteLine("[ar:" & MainForm.TextAr.Text & "]")
             SaveFile.WriteLine("[al:" & MainForm.TextAl.Text & "]")
             SaveFile.WriteLine("[by:" & MainForm.TextBy.Text & "]")
             ' The offset loaded with the file, 500 when it had none.
             SaveFile.WriteLine("[offset:" & Lrcoff & "]")
-            i = 0
             Dim j As Integer
             For j = 0 To MainForm.ListTimeLine.Items.Count - 1
-                SaveFile.WriteLine("[" & MainForm.ListTimeLine.Items(i).Text & "]" & MainForm.ListLyric.Items(i).Text)
-                i += 1
+                SaveFile.WriteLine("[" & MainForm.ListTimeLine.Items(j).Text & "]" & MainForm.ListLyric.Items(j).Text)
             Next
             ' The media line is written last and only when the file exists. RefreshLyric accepts
             ' it on any line.
@@ -290,15 +286,13 @@ Module ModuleFunction
     End Sub
     Public Function GetExtension(ByVal FileName As String) As String
         Try
-            Dim tExtension As String = My.Computer.FileSystem.GetFileInfo(FileName).Extension
-            Return tExtension
+            Return My.Computer.FileSystem.GetFileInfo(FileName).Extension
         Catch ex As Exception
             Return FileName
         End Try
     End Function
     Public Function RipName(ByVal PathName As String)
-        Dim tName As String = My.Computer.FileSystem.GetFileInfo(PathName).Name
-        Return tName
+        Return My.Computer.FileSystem.GetFileInfo(PathName).Name
     End Function
     ''' <summary>
     ''' DoSaving is used as a ring of My.Settings.MaxUndoTimes entries, and DoCount wraps to 0. Any
