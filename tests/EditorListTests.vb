@@ -58,6 +58,11 @@ Public Class EditorListTests
                 Click(Editor.MenuUndo)
                 Click(Editor.BarUndo)
                 Assert.Equal({"00:01.00|one", "00:02.00|two"}, Rows)
+                SelectRow(1)
+                Editor.TextLyric.Text = "TWO"
+                Editor.NButtonEdited.PerformClick()
+                Click(Editor.BarUndo)
+                Assert.Equal({"00:01.00|one", "00:02.00|two"}, Rows)
                 Editor.CheckrChange.Checked = True
                 SelectRow(1)
                 Editor.TextLyric.Text = "live"

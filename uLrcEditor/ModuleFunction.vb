@@ -295,8 +295,9 @@ Module ModuleFunction
         Return My.Computer.FileSystem.GetFileInfo(PathName).Name
     End Function
     ''' <summary>
-    ''' DoSaving is used as a ring of My.Settings.MaxUndoTimes entries, and DoCount wraps to 0. Any
-    ''' failure is ignored and DoCount is not advanced.
+    ''' DoSaving is used as a ring of My.Settings.MaxUndoTimes entries, and DoCount wraps to 0. A new
+    ''' edit starts a new history, so UndoTimes goes back to 0. Any failure is ignored and DoCount is
+    ''' not advanced.
     ''' </summary>
     Public Sub SaveDo()
         Try
@@ -306,6 +307,7 @@ Module ModuleFunction
             DoSaving(DoCount).sTimeLine = MainForm.ListTimeLine.Items(MainForm.ListTimeLine.SelectedIndex).Text
             DoCount += 1
             DoCount = DoCount Mod My.Settings.MaxUndoTimes
+            UndoTimes = 0
         Catch ex As Exception
 
         End Try
