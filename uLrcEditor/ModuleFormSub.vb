@@ -104,6 +104,7 @@ Module ModuleFormSub
         MainForm.TextMedia.Text = ""
         MainForm.SourcePanel.Text = ""
         LyricFile = ""
+        Lrcoff = "500"
         CurrentMedia = ""
         MainForm.MenuAutoSelect.Checked = False
         MainForm.MediaPlayer.URL = ""
@@ -164,6 +165,7 @@ Module ModuleFormSub
             MainForm.TextMedia.Text = ""
             MainForm.SourcePanel.Text = ""
             LyricFile = ""
+            Lrcoff = "500"
             CurrentMedia = ""
             MainForm.MenuAutoSelect.Checked = False
             MainForm.MediaPlayer.URL = ""

@@ -191,7 +191,7 @@ Module ModuleFunction
             SaveFile.WriteLine("[ar:" & MainForm.TextAr.Text & "]")
             SaveFile.WriteLine("[al:" & MainForm.TextAl.Text & "]")
             SaveFile.WriteLine("[by:" & MainForm.TextBy.Text & "]")
-            ' The offset loaded with the file, 500 when it had none.
+            ' The offset loaded with the file; 500 when it had none or the lyric is new.
             SaveFile.WriteLine("[offset:" & Lrcoff & "]")
             Dim j As Integer
             For j = 0 To MainForm.ListTimeLine.Items.Count - 1
